@@ -140,6 +140,9 @@ Module Module1
         End If
     End Function
     Public Function AudioTest() As Boolean
+        Return AudioTest(SoundCheckFile())
+    End Function
+    Public Function SoundCheckFile() As String
         Dim dir = Path.Combine(My.Application.Info.DirectoryPath, "soundcheck")
         Dim di As New DirectoryInfo(dir)
         If Not di.Exists Then di.Create()
@@ -147,7 +150,7 @@ Module Module1
         ' extension.
         Dim FileName = IO.Path.GetFileNameWithoutExtension(di.GetFiles()(0).FullName)
         Dim soundPath = Path.Combine(dir, FileName & ".mp3")
-        Return AudioTest(soundPath)
+        Return soundPath
     End Function
     Public Sub Log(ByVal message As String)
         Console.WriteLine(message)

@@ -39,10 +39,10 @@ Friend Class Properties
     End Sub
 
     ''' <summary>
-    ''' This is the default member, so obj("BasePath") returns the description text, not the value.
+    ''' The description of each setting; Item is the default member, so obj("BasePath") is the value.
     ''' Keys not listed here, BuyGamesURL among them, give "".
     ''' </summary>
-    Default Public ReadOnly Property Descriptions(ByVal key As String) As String
+    Public ReadOnly Property Descriptions(ByVal key As String) As String
         Get
             Select Case key
                 Case "BasePath" : Return "Path to DJ Bingo files"
@@ -107,7 +107,7 @@ Friend Class Properties
     ''' A key missing from the file is filled from the defaults and saved. An unknown key returns ""
     ''' and saves nothing. The setter does not save; call Save.
     ''' </summary>
-    Public Property Item(ByVal key As String) As String
+    Default Public Property Item(ByVal key As String) As String
         Get
             If Items.ContainsKey(key) Then
                 Return Items(key)

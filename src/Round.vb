@@ -12,7 +12,7 @@ Public Class Round
     <DataMember()>
     Public Columns As Integer = 5
     <DataMember()>
-    Public WinType As String = WinTypes.OneAcross.ToString
+    Public WinType As String = WinTypes.OneLine.ToString
     Public Property Win As WinTypes
         Get
             Dim ret As WinTypes
@@ -22,7 +22,7 @@ Public Class Round
             ' An unparsable value is overwritten with "0", which TryParse accepts as a numeric
             ' enum value on later reads.
             WinType = "0"
-            Return WinTypes.OneAcross
+            Return WinTypes.OneLine
         End Get
         Set(value As WinTypes)
             WinType = value.ToString

@@ -204,7 +204,7 @@ Public Module XMLUtil
     Private Function GetKey(ByVal Key64 As String) As Data
         Dim keydata As New Data
         If Key64 Is Nothing Then
-            keydata.Base64 = "<DEFAULT_KEY_BASE64>"
+            keydata.Base64 = "sJPONZR5I8oXPGP5Z+1LcA=="
         Else
             keydata.Base64 = Key64
         End If
@@ -214,7 +214,7 @@ Public Module XMLUtil
     Private Function GetIV(ByVal IV64 As String) As Data
         Dim IVdata As New Data
         If IV64 Is Nothing Then
-            IVdata.Base64 = "<DEFAULT_IV_BASE64>"
+            IVdata.Base64 = "D8eRWLJDi9vyv0obzLk2vg=="
         Else
             IVdata.Base64 = IV64
         End If

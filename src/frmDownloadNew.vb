@@ -287,6 +287,8 @@ Public Class frmDownloadNew
                     Return False
                 End If
 
+                ' A venue typed rather than picked is taken from the fields.
+                If selectedVenue.Name = "" Then selectedVenue = GetVenue()
                 ' Remember the venue
                 If Not BingoUser.isAffiliateUser Then
                     If Not Venues.Venues Is Nothing Then

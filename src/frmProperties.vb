@@ -29,7 +29,7 @@ Public Class frmProperties
 
             row.Cells("Name").Value = item.Key
             row.Key = item.Key
-            row.Cells("Desc").Value = props.Items(item.Key)
+            row.Cells("Desc").Value = props.Descriptions(item.Key)
             row.Cells("Value").Value = item.Value
             ' Current settings override defaults; keys absent from them keep the default.
             If BingoProperties.Items.Keys.Contains(item.Key) Then

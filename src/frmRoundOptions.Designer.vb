@@ -349,7 +349,7 @@ Partial Class frmRoundOptions
         Me.WinOptionPlus.Size = New System.Drawing.Size(28, 17)
         Me.WinOptionPlus.TabIndex = 117
         Me.WinOptionPlus.TabStop = False
-        Me.WinOptionPlus.Tag = "Plus"
+        Me.WinOptionPlus.Tag = "Cross"
         Me.WinOptionPlus.Text = "+"
         '
         'WinOptionV
@@ -361,7 +361,7 @@ Partial Class frmRoundOptions
         Me.WinOptionV.Size = New System.Drawing.Size(29, 17)
         Me.WinOptionV.TabIndex = 116
         Me.WinOptionV.TabStop = False
-        Me.WinOptionV.Tag = "V"
+        Me.WinOptionV.Tag = "LetterV"
         Me.WinOptionV.Text = "V"
         '
         'WinOptionU
@@ -373,7 +373,7 @@ Partial Class frmRoundOptions
         Me.WinOptionU.Size = New System.Drawing.Size(29, 17)
         Me.WinOptionU.TabIndex = 115
         Me.WinOptionU.TabStop = False
-        Me.WinOptionU.Tag = "U"
+        Me.WinOptionU.Tag = "LetterU"
         Me.WinOptionU.Text = "U"
         '
         'WinOptionI
@@ -385,7 +385,7 @@ Partial Class frmRoundOptions
         Me.WinOptionI.Size = New System.Drawing.Size(24, 17)
         Me.WinOptionI.TabIndex = 114
         Me.WinOptionI.TabStop = False
-        Me.WinOptionI.Tag = "I"
+        Me.WinOptionI.Tag = "LetterI"
         Me.WinOptionI.Text = "I"
         '
         'WinOptionH
@@ -397,7 +397,7 @@ Partial Class frmRoundOptions
         Me.WinOptionH.Size = New System.Drawing.Size(29, 17)
         Me.WinOptionH.TabIndex = 4
         Me.WinOptionH.TabStop = False
-        Me.WinOptionH.Tag = "H"
+        Me.WinOptionH.Tag = "LetterH"
         Me.WinOptionH.Text = "H"
         '
         'optionWinL
@@ -409,7 +409,7 @@ Partial Class frmRoundOptions
         Me.optionWinL.Size = New System.Drawing.Size(27, 17)
         Me.optionWinL.TabIndex = 3
         Me.optionWinL.TabStop = False
-        Me.optionWinL.Tag = "L"
+        Me.optionWinL.Tag = "Corner"
         Me.optionWinL.Text = "L"
         '
         'optionWinT
@@ -421,7 +421,7 @@ Partial Class frmRoundOptions
         Me.optionWinT.Size = New System.Drawing.Size(28, 17)
         Me.optionWinT.TabIndex = 3
         Me.optionWinT.TabStop = False
-        Me.optionWinT.Tag = "T"
+        Me.optionWinT.Tag = "LetterT"
         Me.optionWinT.Text = "T"
         '
         'optionWinFullCover
@@ -433,7 +433,7 @@ Partial Class frmRoundOptions
         Me.optionWinFullCover.Size = New System.Drawing.Size(77, 17)
         Me.optionWinFullCover.TabIndex = 3
         Me.optionWinFullCover.TabStop = False
-        Me.optionWinFullCover.Tag = "FullCover"
+        Me.optionWinFullCover.Tag = "FullHouse"
         Me.optionWinFullCover.Text = "Full Cover"
         '
         'optionWinPyramid
@@ -457,7 +457,7 @@ Partial Class frmRoundOptions
         Me.optionWinPictureFrame.Size = New System.Drawing.Size(98, 17)
         Me.optionWinPictureFrame.TabIndex = 3
         Me.optionWinPictureFrame.TabStop = False
-        Me.optionWinPictureFrame.Tag = "PictureFrame"
+        Me.optionWinPictureFrame.Tag = "Frame"
         Me.optionWinPictureFrame.Text = "Picture Frame"
         '
         'optionWinTwoAcross
@@ -469,7 +469,7 @@ Partial Class frmRoundOptions
         Me.optionWinTwoAcross.Size = New System.Drawing.Size(68, 17)
         Me.optionWinTwoAcross.TabIndex = 2
         Me.optionWinTwoAcross.TabStop = False
-        Me.optionWinTwoAcross.Tag = "TwoAcross"
+        Me.optionWinTwoAcross.Tag = "TwoLines"
         Me.optionWinTwoAcross.Text = "2 Across"
         '
         'optionWinOneAcross
@@ -481,7 +481,7 @@ Partial Class frmRoundOptions
         Me.optionWinOneAcross.Size = New System.Drawing.Size(68, 17)
         Me.optionWinOneAcross.TabIndex = 1
         Me.optionWinOneAcross.TabStop = False
-        Me.optionWinOneAcross.Tag = "OneAcross"
+        Me.optionWinOneAcross.Tag = "OneLine"
         Me.optionWinOneAcross.Text = "1 Across"
         '
         'groupHints

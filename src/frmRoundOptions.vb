@@ -76,6 +76,7 @@ Public Class frmRoundOptions
             .option30.IsChecked = (rnd.ClipLength = 30)
             .option20.IsChecked = (rnd.ClipLength = 20)
             .option40.IsChecked = (rnd.ClipLength = 40)
+            .option10.IsChecked = (rnd.ClipLength = 10)
 
             If rnd.PlayStartLock Then
                 Me.GroupBox2.Enabled = False
@@ -144,6 +145,8 @@ Public Class frmRoundOptions
                 rnd.ClipLength = 30
             ElseIf .option20.IsChecked Then
                 rnd.ClipLength = 20
+            ElseIf .option10.IsChecked Then
+                rnd.ClipLength = 10
             Else
                 rnd.ClipLength = 40
             End If
