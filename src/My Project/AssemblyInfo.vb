@@ -9,3 +9,4 @@ Imports System.Runtime.InteropServices
 <Assembly: ComVisible(False)>
 <Assembly: AssemblyVersion("2.1.0.0")>
 <Assembly: AssemblyFileVersion("2.1.0.0")>
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("SelvaLia.Tests")>

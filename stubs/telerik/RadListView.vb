@@ -47,6 +47,7 @@ Namespace Telerik.WinControls.UI
             BorderStyle = BorderStyle.FixedSingle
             myList.Dock = DockStyle.Fill
             myList.BorderStyle = BorderStyle.None
+            myList.BackColor = SystemColors.Window
             myList.IntegralHeight = False
             myList.DrawMode = DrawMode.OwnerDrawFixed
             myHeader.Dock = DockStyle.Top
