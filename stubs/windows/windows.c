@@ -95,7 +95,53 @@ EXPORT int GetLastError(void)
     if (!real_##name) \
         real_##name = (__typeof__(name) *)dlsym(RTLD_NEXT, #name)
 
-/* Path P with '\' turned into '/', in buffer B; P itself if it has none. */
+/* Windows names are not case-sensitive: each part of path B that is missing
+ * takes the name of an entry of its folder that differs from it only in case. */
+static void match_case(char *b)
+{
+    static int (*real_lstat)(const char *, struct stat *);
+    static DIR *(*real_opendir)(const char *);
+    struct stat st;
+    char dir[PATH_MAX];
+    char *p = b, *slash;
+
+    if (!real_lstat) {
+        real_lstat = (int (*)(const char *, struct stat *))dlsym(RTLD_NEXT, "lstat");
+        real_opendir = (DIR * (*)(const char *)) dlsym(RTLD_NEXT, "opendir");
+    }
+    if (real_lstat(b, &st) == 0)
+        return;
+    for (;;) {
+        slash = strchr(p, '/');
+        if (slash)
+            *slash = 0;
+        if (*p && real_lstat(b, &st) != 0) {
+            size_t n = p == b ? 0 : (size_t)(p - b - 1);
+            if (p == b)
+                strcpy(dir, ".");
+            else {
+                memcpy(dir, b, n ? n : 1);
+                dir[n ? n : 1] = 0;
+            }
+            DIR *d = real_opendir(dir);
+            struct dirent *e;
+            while (d && (e = readdir(d)))
+                if (strcasecmp(e->d_name, p) == 0) {
+                    memcpy(p, e->d_name, strlen(p));
+                    break;
+                }
+            if (d)
+                closedir(d);
+        }
+        if (!slash)
+            break;
+        *slash = '/';
+        p = slash + 1;
+    }
+}
+
+/* Path P with '\\' turned into '/' and its case matched, in buffer B; P itself
+ * if it has no '\\'. */
 static const char *fix(const char *p, char *b)
 {
     size_t n;
@@ -107,6 +153,7 @@ static const char *fix(const char *p, char *b)
         return p;
     for (size_t i = 0; i <= n; i++)
         b[i] = p[i] == '\\' ? '/' : p[i];
+    match_case(b);
     return b;
 }
 
@@ -260,6 +307,27 @@ EXPORT int rmdir(const char *path)
     char b[PATH_MAX];
     REAL(rmdir);
     return real_rmdir(fix(path, b));
+}
+
+EXPORT int execve(const char *path, char *const argv[], char *const envp[])
+{
+    char b[PATH_MAX];
+    REAL(execve);
+    return real_execve(fix(path, b), argv, envp);
+}
+
+EXPORT int execv(const char *path, char *const argv[])
+{
+    char b[PATH_MAX];
+    REAL(execv);
+    return real_execv(fix(path, b), argv);
+}
+
+EXPORT int execvp(const char *file, char *const argv[])
+{
+    char b[PATH_MAX];
+    REAL(execvp);
+    return real_execvp(fix(file, b), argv);
 }
 
 EXPORT int chdir(const char *path)

@@ -1,10 +1,8 @@
-Imports System.Runtime.CompilerServices
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Starts the program's state as frmOne_Load does (settings loaded under the working folder) and
-''' closes the dialogs a test opens: every modal form is answered after a short while.
+''' Starts the program's state as frmOne_Load does (settings loaded under the working folder),
+''' makes games, and answers the dialogs a test opens.
 ''' </summary>
 Public Module Harness
     Private Closer As Timer
@@ -19,15 +17,19 @@ Public Module Harness
     End Sub
 
     ''' <summary>
-    ''' While the action runs, each modal form found is closed with the given result.
+    ''' While the action runs, each modal form found is answered: closed with Cancel, or by the
+    ''' answer given.
     ''' </summary>
-    Public Sub AnswerDialogs(action As Action, Optional result As DialogResult = DialogResult.Cancel)
+    Public Sub AnswerDialogs(action As Action, Optional answer As Action(Of Form) = Nothing)
         Closer = New Timer With {.Interval = 200}
         AddHandler Closer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                        If f.Modal Then
-                                            f.DialogResult = result
+                                        If Not f.Modal Then Continue For
+                                        If answer Is Nothing Then
+                                            f.DialogResult = DialogResult.Cancel
                                             f.Close()
+                                        Else
+                                            answer(f)
                                         End If
                                     Next
                                 End Sub
@@ -38,4 +40,29 @@ Public Module Harness
             Closer.Stop()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A game of this machine with two rounds of 15 tracks, 3 for each card column; the tracks'
+    ''' .mp3e files are made from the sound check MP3, with keys as the cloud gives them.
+    ''' </summary>
+    Public Function MakeGame(Optional id As Integer = 9001) As Game
+        Dim g As New Game With {.ID = id, .GameID = 1, .Name = "Test Game", .Venue = "The Pub", .Occasion = "Quiz Night",
+            .DateScheduled = "12/20/2026", .DateExpired = Date.Now.AddDays(30).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture),
+            .MachineID = BingoProperties.MachineID, .Mode = "PromoOnly"}
+        Dim mp3 As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "soundcheck", "soundcheck.mp3")
+        For r As Integer = 1 To 2
+            Dim rnd As New Round With {.Name = "Round " & r}
+            For i As Integer = 0 To 14
+                Dim t As New Track With {.ID = id * 100 + r * 20 + i, .Title = "Song " & r & "." & i, .Artist = "Artist " & i, .CardColumn = i Mod 5, .ClipPosition = 1, .PlayLength = 2}
+                If Not File.Exists(t.EnryptedFile) Then
+                    File.WriteAllText(t.EnryptedFile & ".key", XMLUtil.Encrypt(XMLUtil.SaveNew(mp3, t.EnryptedFile), "", Nothing))
+                End If
+                t.Key = File.ReadAllText(t.EnryptedFile & ".key")
+                rnd.Magazine.Add(t)
+            Next
+            g.Rounds.Add(rnd)
+        Next
+        BingoGame = g
+        Return g
+    End Function
 End Module

@@ -1,0 +1,159 @@
+Public Class GameTests
+    Public Sub New()
+        Harness.Start()
+        bPreview = False
+    End Sub
+
+    ''' <summary>
+    ''' Marks the tracks of the card's cells where the pattern is True, all but the first when
+    ''' oneShort.
+    ''' </summary>
+    Private Sub Mark(card As Card, pattern As Boolean(,), oneShort As Boolean)
+        For Each t In BingoGame.CurrentRound.Magazine
+            t.Played = False
+        Next
+        Dim skip As Boolean = oneShort
+        For r As Integer = 0 To 2
+            For c As Integer = 0 To 4
+                If Not pattern(r, c) Then Continue For
+                If skip Then
+                    skip = False
+                Else
+                    card.Rounds(BingoGame.CurrentRoundIndex - 1).Columns(c).Cells(r).Played = True
+                End If
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ACardWinsOnACompletedPatternAndNotOneCellShort()
+        Dim g = MakeGame()
+        g.CurrentRoundIndex = 1
+        Dim f As New frmGame
+        For Each w In {WinTypes.OneLine, WinTypes.LetterT}
+            g.CurrentRound.Win = w
+            Dim card = g.GetCard("105")
+            Dim pattern = Wins.Board(w)(0).filled
+            Mark(card, pattern, True)
+            Assert.False(f.CheckCard("105"))
+            Mark(card, pattern, False)
+            Assert.True(f.CheckCard("105"))
+            Assert.Contains("BINGO", f.lCardResult.Text)
+        Next
+        Assert.False(f.CheckCard("10x"))
+        Assert.Contains("must be a number", f.lCardResult.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AProgressiveRoundWonWithinTargetShowsThePot()
+        Dim g = MakeGame()
+        g.CurrentRoundIndex = 1
+        g.CurrentRound.Win = WinTypes.FullHouse
+        g.CurrentRound.Progressive = True
+        g.CurrentRound.Pot = "$75"
+        Dim f As New frmGame
+        Mark(g.GetCard("101"), Wins.Board(WinTypes.FullHouse)(0).filled, False)
+        g.CurrentSongIndex = 14
+        g.CurrentRound.Target = 15
+        Assert.True(f.CheckCard("101"))
+        Assert.Contains("$75", f.lCardResult.Text)
+        g.CurrentRound.Target = 14
+        f.CheckCard("101")
+        Assert.DoesNotContain("$75", f.lCardResult.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheCueHoldsEachMagazineIndexOnce()
+        Dim g = MakeGame()
+        g.CurrentRoundIndex = 2
+        Dim f As New frmGame
+        f.DrawCue()
+        Assert.Equal(Enumerable.Range(0, 15), g.CueIndex.OrderBy(Function(i) i))
+        Assert.Equal(-1, g.CurrentSongIndex)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ClipsStartAtTheHookARandomSecondOrTheStart()
+        Dim f As New frmGame
+        Dim t As New Track With {.ClipPosition = 42, .PlayLength = 200}
+        Dim rnd As New Round With {.ClipLength = 30, .ClipPlayStart = "Hook"}
+        Assert.Equal(42, f.ClipStart(rnd, t))
+        rnd.ClipPlayStart = "Start"
+        Assert.Equal(0, f.ClipStart(rnd, t))
+        rnd.ClipPlayStart = "Random"
+        For i As Integer = 1 To 50
+            Assert.InRange(f.ClipStart(rnd, t), 0, 170)
+        Next
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub NextSongPlaysTheCueAndSaysWhenItIsUsedUp()
+        Dim g = MakeGame(9002)
+        g.CurrentRoundIndex = 1
+        Dim f As New frmGame
+        f.DrawCue()
+        For i As Integer = 1 To 15
+            Assert.True(f.NextSong())
+            Assert.True(fAudio._audio.bPlaying)
+            Assert.True(g.CurrentSong.Played)
+            Assert.Equal(g.CurrentSong.Title, f.lTitle.Text)
+            Assert.Equal("BINGO"(g.CurrentSong.CardColumn), f.lColumn.Text)
+        Next
+        Assert.False(f.NextSong())
+        Assert.Contains("no more songs", f.lStatus.Text)
+        Assert.False(fAudio._audio.bPlaying)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AGameSavedMidRoundResumesAtItsRoundAndSong()
+        Dim g = MakeGame(9003)
+        g.CurrentRoundIndex = 2
+        Dim f As New frmGame
+        f.DrawCue()
+        f.NextSong()
+        f.NextSong()
+        f.Dispose()
+        Dim cue = g.CueIndex.ToList
+
+        Dim resumed = Game.Load(g.FileName())
+        BingoGame = resumed
+        Dim f2 As New frmGame
+        Harness.AnswerDialogs(Sub() Assert.True(f2.StartRound()), Sub(d) DirectCast(d, frmRoundOptions).btClose.PerformClick())
+        Assert.Equal(2, resumed.CurrentRoundIndex)
+        Assert.Equal(1, resumed.CurrentSongIndex)
+        Assert.Equal(cue, resumed.CueIndex)
+        Assert.True(resumed.CurrentSong.Played)
+        f2.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheLastRoundEndsTheGameWithItsHistory()
+        Dim g = MakeGame(9004)
+        g.CurrentRoundIndex = 2
+        Dim f As New frmGame
+        f.EndGame()
+        Assert.True(Game.Load(g.FileName()).Finished)
+        Assert.Contains(PlayedHistory.Load().Games, Function(h) h.ID = 9004 And h.DateEnd <> "")
+    End Sub
+
+    <Fact>
+    Public Sub RoundOptionsComeBackAsTheyWereFilled()
+        For Each length In {10, 20, 30, 40, 50}
+            Dim r As New Round With {.ClipLength = length, .Fade = False, .ClipPlayStart = "Random", .Win = WinTypes.LetterH}
+            Dim f As New frmRoundOptions
+            f.Fill(2, r)
+            Dim back As New Round
+            f.UpdateRound(back)
+            Assert.Equal(length, back.ClipLength)
+            Assert.False(back.Fade)
+            Assert.Equal("Random", back.ClipPlayStart)
+            Assert.Equal(WinTypes.LetterH, back.Win)
+            f.Dispose()
+        Next
+    End Sub
+End Class
