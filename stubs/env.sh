@@ -4,8 +4,10 @@
 # Uses: ROOT (checkout), WORK (the working folder), CLOUD_PORT.
 set -e
 BUILD="$ROOT/build"
-dotnet build "$ROOT/tests/SelvaLia.Tests/SelvaLia.Tests.vbproj" -o "$BUILD/app" -nologo -v q
-dotnet build "$ROOT/stubs/cloud/Cloud.vbproj" -o "$BUILD/cloud" -nologo -v q
+dotnet build "$ROOT/tests/SelvaLia.Tests/SelvaLia.Tests.vbproj" -o "$BUILD/app" -nologo -v q -clp:ErrorsOnly
+dotnet build "$ROOT/stubs/cloud/Cloud.vbproj" -o "$BUILD/cloud" -nologo -v q -clp:ErrorsOnly
+dotnet build "$ROOT/stubs/screen/GameScreen.vbproj" -o "$BUILD/screen" -nologo -v q -clp:ErrorsOnly
+(cd "$BUILD/screen" && mkbundle --simple --deps -o GameScreen.bundle GameScreen.exe --machine-config /etc/mono/4.5/machine.config --config /etc/mono/config >/dev/null)
 gcc -shared -fPIC -O2 -o "$ROOT/stubs/windows/libkernel32.so" "$ROOT/stubs/windows/windows.c" -ldl
 bash "$ROOT/stubs/cloud/certs.sh" "$BUILD/certs" >/dev/null
 
@@ -31,5 +33,5 @@ export PATH="$ROOT/stubs/bin:$PATH"
 export LD_LIBRARY_PATH="$ROOT/stubs/windows" LD_PRELOAD="$ROOT/stubs/windows/libkernel32.so"
 # The game screen program at the path the WebBrowser setting names by default.
 mkdir -p "$WORK/C:/Program Files (x86)/DJ Bingo"
-cp "$ROOT/stubs/bin/GameScreen.exe" "$WORK/C:/Program Files (x86)/DJ Bingo/"
+cp "$BUILD/screen/GameScreen.bundle" "$WORK/C:/Program Files (x86)/DJ Bingo/GameScreen.exe"
 set +e

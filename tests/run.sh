@@ -6,7 +6,7 @@ CLOUD_PORT="${CLOUD_PORT:-8889}"
 source "$ROOT/stubs/env.sh" || exit 1
 RUNNER="$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472)"
 cp "$RUNNER"/* "$BUILD/app/"
-export CLOUD_TEST_URL="http://127.0.0.1:$CLOUD_PORT"
+export CLOUD_TEST_URL="http://127.0.0.1:$CLOUD_PORT" SELVALIA_TEST_WORK="$WORK"
 cd "$WORK"
 mono "$BUILD/app/xunit.console.exe" "$BUILD/app/SelvaLia.Tests.dll" -noshadow -parallel none -nologo "$@" 2>&1 | tee "$WORK/tests.log"
 kill $CLOUD_PID 2>/dev/null

@@ -140,17 +140,30 @@ static void match_case(char *b)
     }
 }
 
-/* Path P with '\\' turned into '/' and its case matched, in buffer B; P itself
- * if it has no '\\'. */
+/* Path P with '\\' turned into '/' and its case matched, in buffer B.
+ * Mono itself opens some Windows paths without their drive ("C:\\X\\p.exe" as
+ * "/X/p.exe", as when it starts a program): such a path that is missing is
+ * taken under the working folder's "C:", where C:\\ is. Else P itself. */
 static const char *fix(const char *p, char *b)
 {
     size_t n;
+    static int (*real_access)(const char *, int);
 
-    if (!p || !strchr(p, '\\'))
+    if (!p)
         return p;
     n = strlen(p);
-    if (n >= PATH_MAX)
+    if (n + 3 >= PATH_MAX)
         return p;
+    if (!strchr(p, '\\')) {
+        if (p[0] != '/')
+            return p;
+        if (!real_access)
+            real_access = (int (*)(const char *, int))dlsym(RTLD_NEXT, "access");
+        if (real_access(p, F_OK) == 0)
+            return p;
+        snprintf(b, PATH_MAX, "C:%s", p);
+        return real_access(b, F_OK) == 0 ? b : p;
+    }
     for (size_t i = 0; i <= n; i++)
         b[i] = p[i] == '\\' ? '/' : p[i];
     match_case(b);
@@ -242,11 +255,9 @@ EXPORT FILE *fopen64(const char *path, const char *m)
         return real_##name(fix(path, b), a); \
     }
 
-WRAP1(int, stat, struct stat *)
 WRAP1(int, lstat, struct stat *)
 WRAP1(int, stat64, struct stat64 *)
 WRAP1(int, lstat64, struct stat64 *)
-WRAP1(int, access, int)
 WRAP1(int, chmod, mode_t)
 WRAP1(int, truncate, off_t)
 WRAP1(int, utime, const struct utimbuf *)
@@ -307,6 +318,20 @@ EXPORT int rmdir(const char *path)
     char b[PATH_MAX];
     REAL(rmdir);
     return real_rmdir(fix(path, b));
+}
+
+EXPORT int access(const char *path, int mode)
+{
+    char b[PATH_MAX];
+    REAL(access);
+    return real_access(fix(path, b), mode);
+}
+
+EXPORT int stat(const char *path, struct stat *st)
+{
+    char b[PATH_MAX];
+    REAL(stat);
+    return real_stat(fix(path, b), st);
 }
 
 EXPORT int execve(const char *path, char *const argv[], char *const envp[])

@@ -9,6 +9,8 @@ Public Module Harness
 
     Public Sub Start()
         If BingoProperties IsNot Nothing Then Return
+        ' The runner moves to the tests' folder; tests/run.sh names the working folder.
+        If Environment.GetEnvironmentVariable("SELVALIA_TEST_WORK") IsNot Nothing Then Directory.SetCurrentDirectory(Environment.GetEnvironmentVariable("SELVALIA_TEST_WORK"))
         For Each folder In {"data1", "games", "xml", "art", "index", "log", "music"}
             IO.Directory.CreateDirectory("C:\BrilaLin\bingo\" & folder)
         Next
