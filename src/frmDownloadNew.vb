@@ -810,7 +810,8 @@ Public Class frmDownloadNew
             If webclient.Download() Then
                 ' Only a complete download is moved onto the target name, and a failed one stays
                 ' as the temp file. MoveTo throws when the target already exists, and the catch
-                ' below turns that into False.
+                ' below turns that into False. Refresh drops the Exists read before the download.
+                download.Refresh()
                 download.MoveTo(diskfi.FullName)
                 Return True
             End If

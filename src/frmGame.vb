@@ -271,8 +271,9 @@ Public Class frmGame
             HTMLProcess = Process.Start(url)
         Else
             HTMLProcess = Process.Start(BingoProperties("WebBrowser"), url)
+            ' The screen program's process is named after its file, as SendScreenClose looks for it.
+            HTMLProcessName = IO.Path.GetFileNameWithoutExtension(BingoProperties("WebBrowser").Replace("\", "/"))
         End If
-        If HTMLProcess IsNot Nothing Then HTMLProcessName = HTMLProcess.ProcessName
     End Sub
 
     Private Sub frmGame_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing

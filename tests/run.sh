@@ -8,8 +8,10 @@ RUNNER="$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/
 cp "$RUNNER"/* "$BUILD/app/"
 export CLOUD_TEST_URL="http://127.0.0.1:$CLOUD_PORT" SELVALIA_TEST_WORK="$WORK"
 cd "$WORK"
-mono "$BUILD/app/xunit.console.exe" "$BUILD/app/SelvaLia.Tests.dll" -noshadow -parallel none -nologo "$@" 2>&1 | tee "$WORK/tests.log"
-kill $CLOUD_PID 2>/dev/null
+echo "Working folder: $WORK"
+mono "$BUILD/app/xunit.console.exe" "$BUILD/app/SelvaLia.Tests.dll" -noshadow -parallel none -nologo "$@" > "$WORK/tests.log" 2>&1
+cat "$WORK/tests.log"
+kill $CLOUD_PID $XVFB_PID 2>/dev/null
 SUMMARY=$(grep -E "Total: [0-9]+" "$WORK/tests.log" | tail -1)
 TOTAL=$(echo "$SUMMARY" | sed -E 's/.*Total: ([0-9]+).*/\1/')
 FAILED=$(echo "$SUMMARY" | sed -E 's/.*Failed: ([0-9]+).*/\1/')

@@ -1,0 +1,103 @@
+Imports System.Net
+
+''' <summary>
+''' Against the cloud stand-in that tests/run.sh starts: the program reaches it as its proxy.
+''' </summary>
+Public Class CloudTests
+    Public Sub New()
+        Harness.Start()
+        bPreview = False
+        SignIn("dj", "dj-pass")
+    End Sub
+
+    Private Shared Function SignIn(name As String, password As String) As frmLogin
+        Dim f As New frmLogin
+        f.Show()
+        f.tbUser.Text = name
+        f.tbPassword.Text = password
+        Harness.AnswerDialogs(Sub() f.btOK.PerformClick())
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Credits are billing: only the stand-in's own test address gives them.
+    ''' </summary>
+    Private Shared Function Credits(Optional count As Integer = -1) As Integer
+        Dim web As New WebClient With {.Proxy = Nothing}
+        Dim url As String = Environment.GetEnvironmentVariable("CLOUD_TEST_URL") & "/test/credits?user=dj"
+        If count >= 0 Then web.UploadString(url & "&count=" & count, "")
+        Dim answer As String = web.DownloadString(url)
+        Return CInt(Text.RegularExpressions.Regex.Match(answer, """Credits"":(\d+)").Groups(1).Value)
+    End Function
+
+    <Fact>
+    Public Sub SignInIsAcceptedOrRefused()
+        Assert.True(BingoUser.isAdmin And BingoUser.isPrinter And BingoUser.mayPurchase)
+        Assert.Equal("dj", New Properties().Load()("User"))
+
+        BingoUser = New User
+        Dim refused = SignIn("dj", "wrong")
+        Assert.Contains("refused", refused.lMessage.Text)
+        Assert.False(BingoUser.LoggedIn)
+        Assert.Contains("user name", SignIn(" ", "dj-pass").lMessage.Text)
+        SignIn("dj", "dj-pass")
+    End Sub
+
+    <Fact>
+    Public Sub TheGameListCarriesTheCatalogAndTheCredits()
+        Credits(3)
+        Dim list = New GameList().Download(New PlayedHistory With {.Venue = "The Pub"}.ToString)
+        Assert.NotEmpty(list.Games)
+        Assert.All(list.Games, Sub(g) Assert.False(String.IsNullOrEmpty(g.Name)))
+        Assert.Equal(3, list.Credits)
+    End Sub
+
+    <Fact>
+    Public Sub ADownloadedGameIsSavedWithVerifiedTracksAndItsBalanceUploadTakesACredit()
+        Credits(2)
+        Dim list = New GameList().Download(New PlayedHistory().ToString)
+        Dim chosen = list.Games.First(Function(c) c.Name <> "Demo")
+        Dim f As New frmDownloadNew
+        Harness.AnswerDialogs(Sub() Assert.True(f.DownloadGame(CStr(chosen.GameID), New Venue With {.Name = "The Pub"}, "Quiz Night", Today.AddDays(1))))
+        Dim g = Game.Load(BingoGame.FileName())
+        Assert.Equal("The Pub", g.Venue)
+        Assert.Equal(BingoProperties.MachineID, g.MachineID)
+        For Each t In g.Rounds.SelectMany(Function(r) r.Magazine)
+            Assert.True(fAudio._audio.VerifyFile(t.EnryptedFile, t.Key))
+        Next
+        Assert.Equal(1, Credits())
+        Assert.NotEmpty(Directory.GetFiles(BingoProperties("WebServerRoot"), "gamescreen.htm", SearchOption.AllDirectories))
+
+        ' A damaged track file fails.
+        Dim track = g.Rounds(0).Magazine(0)
+        Dim text = File.ReadAllText(track.EnryptedFile)
+        File.WriteAllText(track.EnryptedFile, text.Substring(0, text.Length - 7))
+        Assert.False(fAudio._audio.VerifyFile(track.EnryptedFile, track.Key))
+        File.Delete(track.EnryptedFile)
+    End Sub
+
+    <Fact>
+    Public Sub WithoutCreditsNothingIsDownloaded()
+        Credits(0)
+        Dim before = Directory.GetFiles("C:\BrilaLin\bingo\games").Length
+        Dim f As New frmDownloadNew
+        Harness.AnswerDialogs(Sub() f.DownloadGame("1", New Venue With {.Name = "The Pub"}, "Quiz Night", Today))
+        Assert.Null(BingoGame)
+        Assert.Equal(before, Directory.GetFiles("C:\BrilaLin\bingo\games").Length)
+        Assert.Equal(0, Credits())
+    End Sub
+
+    <Fact>
+    Public Sub SoftCardMessagesGoToTheOutbox()
+        MakeGame()
+        Dim f As New frmSoftCard
+        f.Show()
+        f.tbEmail.Text = "player@example.com"
+        f.bEmail.PerformClick()
+        f.tbPhone.Text = "5550100"
+        f.bSMS.PerformClick()
+        Dim outbox = File.ReadAllText(Path.Combine(Environment.GetEnvironmentVariable("SELVALIA_TEST_WORK"), "cloud", "outbox.txt"))
+        Assert.Contains("player@example.com", outbox)
+        Assert.Contains("5550100", outbox)
+    End Sub
+End Class
