@@ -30,7 +30,6 @@ Partial Class frmAudio
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(250, 167)
         Me.Name = "frmAudio"
-        Me.ShowInTaskbar = False
         Me.Text = "Audio"
         Me.ResumeLayout(False)
 

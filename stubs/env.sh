@@ -20,7 +20,7 @@ fi
 
 if [ -z "$DISPLAY" ]; then
     for n in $(seq 90 120); do [ -e /tmp/.X11-unix/X$n ] || break; done
-    Xvfb :$n -screen 0 1280x1024x24 >/dev/null 2>&1 &
+    Xvfb :$n -screen 0 1600x1200x24 -dpi 144 >/dev/null 2>&1 &
     XVFB_PID=$!
     export DISPLAY=:$n
     sleep 1

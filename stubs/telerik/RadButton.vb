@@ -1,5 +1,6 @@
 ' Stand-in for Telerik UI for WinForms, built on WinForms controls: a push button.
 Imports System.ComponentModel
+Imports System.Drawing
 Imports System.Windows.Forms
 
 Namespace Telerik.WinControls.UI
@@ -14,6 +15,12 @@ Namespace Telerik.WinControls.UI
 
         ''' <summary>Kept for the designer; a WinForms Button already wraps long text.</summary>
         Public Property TextWrap As Boolean
+
+        ''' <summary>Like the themed button, it keeps its own colours rather than its parent's.</summary>
+        Public Sub New()
+            BackColor = SystemColors.Control
+            ForeColor = SystemColors.ControlText
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

@@ -9,6 +9,11 @@ Namespace Telerik.WinControls.UI
         Inherits CheckBox
         Implements ISupportInitialize
 
+        ''' <summary>Sizes itself to its text, as the Telerik control does by default.</summary>
+        Public Sub New()
+            AutoSize = True
+        End Sub
+
         Public Event ToggleStateChanged(sender As Object, args As StateChangedEventArgs)
 
         Protected Overrides Sub OnCheckedChanged(e As EventArgs)

@@ -9,6 +9,11 @@ Namespace Telerik.WinControls.UI
         Inherits Label
         Implements ISupportInitialize
 
+        ''' <summary>Sizes itself to its text, as the Telerik control does by default.</summary>
+        Public Sub New()
+            AutoSize = True
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 

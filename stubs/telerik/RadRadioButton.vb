@@ -17,6 +17,11 @@ Namespace Telerik.WinControls.UI
         Inherits RadioButton
         Implements ISupportInitialize
 
+        ''' <summary>Sizes itself to its text, as the Telerik control does by default.</summary>
+        Public Sub New()
+            AutoSize = True
+        End Sub
+
         Public Event ToggleStateChanged(sender As Object, args As StateChangedEventArgs)
 
         Public Property IsChecked As Boolean
