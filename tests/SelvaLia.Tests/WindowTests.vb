@@ -1,0 +1,59 @@
+''' <summary>
+''' The main window's smaller jobs: sound check, settings, errors and the dialogs nothing opens yet.
+''' </summary>
+Public Class WindowTests
+    Public Sub New()
+        Harness.Start()
+    End Sub
+
+    <Fact>
+    Public Sub TheSoundCheckPlaysAndStops()
+        Dim f As New frmSoundCheck
+        f.Show()
+        f.btPlay.PerformClick()
+        Assert.True(fAudio._audio.bPlaying)
+        Assert.StartsWith("...Playing...", f.lStatus.Text)
+        f.btStop.PerformClick()
+        Assert.False(fAudio._audio.bPlaying)
+        f.btRestart.PerformClick()
+        Assert.True(AudioTest())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SettingsShowTheirDescriptionsAndOKSavesAnEdit()
+        Dim f As New frmProperties
+        f.Show()
+        Dim grid = DirectCast(f.Controls.Find("iGridDirect", True)(0), TenTec.Windows.iGridLib.iGrid)
+        Assert.Equal("Port of local web server", grid.Cells("WebServerPort", "Desc").Value)
+        grid.Cells("FadeFactor", "Value").Value = "2500"
+        f.OK_Button.PerformClick()
+        Assert.Equal("2500", New Properties().Load()("FadeFactor"))
+
+        Dim reset As New frmProperties
+        reset.Show()
+        Harness.AnswerDialogs(Sub() reset.bReset.PerformClick(), Sub(d)
+                                                                      d.DialogResult = DialogResult.OK
+                                                                      d.Close()
+                                                                  End Sub)
+        Assert.Equal("1800", BingoProperties("FadeFactor"))
+        Assert.NotEmpty(Directory.GetFiles("C:\BrilaLin\bingo\data1", "BingoSettings.json.*"))
+        reset.Close()
+        BingoProperties.Items("OldMachineID") = BingoProperties.MachineID
+    End Sub
+
+    <Fact>
+    Public Sub ErrorsAreRecordedAndShownWhenAlertOnErrorIsSet()
+        BingoGame = Nothing
+        ErrorMsg("Tape jammed", "deck 2")
+        Assert.Contains(PlayedHistory.Load().ErrorList, Function(e) e.Message = "Tape jammed" And e.Notes = "deck 2")
+        Dim shown As String = Nothing
+        BingoProperties("AlertOnError") = "true"
+        Harness.AnswerDialogs(Sub() ErrorMsg("Needle skipped"), Sub(d)
+                                                                    shown = DirectCast(d, ErrorDialog).lMessage.Text
+                                                                    d.Close()
+                                                                End Sub)
+        BingoProperties("AlertOnError") = "false"
+        Assert.Equal("Needle skipped", shown)
+    End Sub
+End Class
