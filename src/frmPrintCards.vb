@@ -80,12 +80,12 @@ Public Class frmPrintCards
         ' this card's ID.
         _header = ReformatHeader(_card.ID)
 
-        g.DrawString(_header, _headerFont, Brushes.Black, New RectangleF(a.X, a.Y, a.Width, _headerHeight))
+        DrawText(g, _header, _headerFont, Brushes.Black, New RectangleF(a.X, a.Y, a.Width, _headerHeight))
 
         _footer = FormatFooter(_card.ID)
 
         ' The footer sits 0.1 inch below the drawing area.
-        g.DrawString(_footer, _footerFont, Brushes.Black, New RectangleF(a.X, a.Height + a.Y + 0.1, a.Width, _headerHeight))
+        DrawText(g, _footer, _footerFont, Brushes.Black, New RectangleF(a.X, a.Height + a.Y + 0.1, a.Width, _headerHeight))
 
         Dim stringFormat As New StringFormat()
         stringFormat.Alignment = StringAlignment.Center
@@ -101,7 +101,7 @@ Public Class frmPrintCards
 
         g.DrawRectangles(New Pen(Color.Black, 0.03), rectangles)
 
-        g.DrawString("Player Name", New Drawing.Font("Open Sans", 14, System.Drawing.GraphicsUnit.Point), Brushes.LightGray, rectangles(0), stringFormat)
+        DrawText(g, "Player Name", New Drawing.Font("Open Sans", 14, System.Drawing.GraphicsUnit.Point), Brushes.LightGray, rectangles(0), stringFormat)
 
         PrintRounds(g, BingoGame, _card, New RectangleF(a.X, a.Y + _headerHeight, a.Width, a.Height - _headerHeight))
 
@@ -168,7 +168,7 @@ Public Class frmPrintCards
         ' Rounds without a name use their 1-based position, e.g. index 0 prints "Round 1".
         If roundname Is Nothing Or roundname.Length = 0 Then roundname = "Round " & rr + 1
 
-        g.DrawString(roundname,
+        DrawText(g, roundname,
             _font, Brushes.Black,
             New RectangleF(a.X,
                            a.Y,
@@ -183,7 +183,7 @@ Public Class frmPrintCards
         stringFormat.LineAlignment = StringAlignment.Center
         stringFormat.Alignment = StringAlignment.Center
 
-        g.DrawString(backChar, _font, Brushes.DarkGray, a, stringFormat)
+        DrawText(g, backChar, _font, Brushes.DarkGray, a, stringFormat)
 
         Dim p As New Pen(Color.DarkGray, 0.001)
 
@@ -234,7 +234,7 @@ Public Class frmPrintCards
 
         If backChar IsNot Nothing AndAlso backChar.Length > 0 Then
             stringFormat.LineAlignment = StringAlignment.Center
-            g.DrawString(backChar, _fontBack, Brushes.LightGray, New RectangleF(a.X, a.Y, a.Width, a.Height), stringFormat)
+            DrawText(g, backChar, _fontBack, Brushes.LightGray, New RectangleF(a.X, a.Y, a.Width, a.Height), stringFormat)
         End If
         Dim _title As String = dex(_track.DisplayTitle)
         Dim _artist As String = dex(_track.DisplayArtist)
@@ -246,8 +246,8 @@ Public Class frmPrintCards
 
         ' Heights are in inches. The artist uses 8 pt if that fits under 0.17 inch, else 7 pt if
         ' under 0.15 inch, else 6 pt.
-        _artistEstimatedHeightSmall = g.MeasureString(_artist, _fontNormalSmall, a.Width).Height
-        _artistEstimatedHeightBig = g.MeasureString(_artist, _fontArtistBig, a.Width).Height
+        _artistEstimatedHeightSmall = TextHeight(g, _artist, _fontNormalSmall, a.Width)
+        _artistEstimatedHeightBig = TextHeight(g, _artist, _fontArtistBig, a.Width)
         If _artistEstimatedHeightBig < 0.17 Then
             _font = _fontArtistBig
         ElseIf _artistEstimatedHeightSmall < 0.15 Then
@@ -256,9 +256,9 @@ Public Class frmPrintCards
             _font = _fontNormalBig
         End If
 
-        _titleEstimatedHeight = g.MeasureString(_title, _fontTitle, a.Width).Height
+        _titleEstimatedHeight = TextHeight(g, _title, _fontTitle, a.Width)
 
-        _artistEstimatedHeight = g.MeasureString(_artist, _font, a.Width).Height
+        _artistEstimatedHeight = TextHeight(g, _artist, _font, a.Width)
 
         ' By default the title gets the top 3/5 of the cell and the artist the rest. A tall title
         ' takes 3/4, and a tall artist under a short title gets everything below 1/3.
@@ -270,15 +270,49 @@ Public Class frmPrintCards
         End If
 
         stringFormat.LineAlignment = StringAlignment.Center
-        g.DrawString(_title, _fontTitle, Brushes.Black, New RectangleF(a.X, a.Y, a.Width, _posY), stringFormat)
+        DrawText(g, _title, _fontTitle, Brushes.Black, New RectangleF(a.X, a.Y, a.Width, _posY), stringFormat)
 
         g.DrawRectangles(p, New RectangleF() {a})
 
         stringFormat.LineAlignment = StringAlignment.Near
         ' The artist is top-aligned from the split point rather than centred.
-        g.DrawString(_artist + vbCrLf, _font, Brushes.Black, New RectangleF(a.X, a.Y + _posY, a.Width, a.Height - _posY), stringFormat)
+        DrawText(g, _artist + vbCrLf, _font, Brushes.Black, New RectangleF(a.X, a.Y + _posY, a.Width, a.Height - _posY), stringFormat)
 
     End Sub
+
+    ''' <summary>
+    ''' Sets g up for text and returns its units to the inch. Mono's libgdiplus places text in the
+    ''' units of the surface underneath whatever the page unit (pixels of the preview's bitmap,
+    ''' points of the printed page) and sizes it for 96 dpi, so text is drawn in those units and,
+    ''' on Mono's printed page, at a scale of 72/96.
+    ''' </summary>
+    Private Function TextUnits(g As Graphics) As Single
+        g.PageUnit = If(PrintDocument1.PrintController.IsPreview, GraphicsUnit.Pixel, GraphicsUnit.Point)
+        If g.PageUnit = GraphicsUnit.Pixel Then Return g.DpiX
+        If Type.GetType("Mono.Runtime") Is Nothing Then Return 72
+        g.ScaleTransform(0.75, 0.75)
+        Return 96
+    End Function
+
+    ''' <summary>
+    ''' Draws text in a rectangle given in inches.
+    ''' </summary>
+    Private Sub DrawText(g As Graphics, s As String, font As Drawing.Font, brush As Brush, a As RectangleF, Optional format As StringFormat = Nothing)
+        Dim u As Single = TextUnits(g)
+        g.DrawString(s, font, brush, New RectangleF(a.X * u, a.Y * u, a.Width * u, a.Height * u), format)
+        g.ResetTransform()
+        g.PageUnit = GraphicsUnit.Inch
+    End Sub
+
+    ''' <summary>
+    ''' Height in inches of text wrapped to a width in whole inches.
+    ''' </summary>
+    Private Function TextHeight(g As Graphics, s As String, font As Drawing.Font, width As Integer) As Single
+        Dim u As Single = TextUnits(g)
+        TextHeight = g.MeasureString(s, font, width * u).Height / u
+        g.ResetTransform()
+        g.PageUnit = GraphicsUnit.Inch
+    End Function
 
     Private Sub CheckIDs()
 
@@ -340,7 +374,7 @@ Public Class frmPrintCards
 
         _id = Integer.Parse(txtPrintLowest.Text)
 
-        Me.PrintDocument1.DefaultPageSettings.Landscape = True
+        Landscape()
 
         ' Tries to open the Print Dialog and Print!
 
@@ -357,12 +391,30 @@ Public Class frmPrintCards
 
         _id = Integer.Parse(txtPrintLowest.Text)
 
-        Me.PrintDocument1.DefaultPageSettings.Landscape = True
+        Landscape()
 
+        ' Mono's preview prints through a status dialog controller already on the document (as
+        ' Print leaves it), else leaves its own preview controller there; a standard one is put
+        ' back on either side.
+        PrintDocument1.PrintController = New StandardPrintController
         PrintPreviewDialog1.ShowDialog()
+        PrintDocument1.PrintController = New StandardPrintController
 
         FillPrintedCard()
 
+    End Sub
+
+    ''' <summary>
+    ''' Lays the page landscape. Mono previews a landscape page on upright paper, and has CUPS turn
+    ''' the printed pages after the first once more, so there the paper is turned instead.
+    ''' </summary>
+    Private Sub Landscape()
+        Dim paper As PaperSize = PrintDocument1.DefaultPageSettings.PaperSize
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            Me.PrintDocument1.DefaultPageSettings.Landscape = True
+        ElseIf paper.Width < paper.Height Then
+            PrintDocument1.DefaultPageSettings.PaperSize = New PaperSize(paper.PaperName, paper.Height, paper.Width)
+        End If
     End Sub
 
     Private Sub bAddCards_Click(sender As Object, e As EventArgs) Handles bAddCards.Click
@@ -493,11 +545,11 @@ Public Class frmPrintCards
     End Sub
 
     Private Sub txtPrintLowest_TextChanged(sender As Object, e As EventArgs) Handles txtPrintLowest.TextChanged
-        check()
+        CheckIDs()
     End Sub
 
     Private Sub txtPrintHighest_TextChanged(sender As Object, e As EventArgs) Handles txtPrintHighest.TextChanged
-        check()
+        CheckIDs()
     End Sub
 
 End Class
