@@ -66,7 +66,18 @@ Public Class CloudTests
             Assert.True(fAudio._audio.VerifyFile(t.EnryptedFile, t.Key))
         Next
         Assert.Equal(1, Credits())
-        Assert.NotEmpty(Directory.GetFiles(BingoProperties("WebServerRoot"), "gamescreen.htm", SearchOption.AllDirectories))
+        Dim root As String = BingoProperties("WebServerRoot")
+        Dim art = New DownloadList().Download(CStr(g.ID)).Files
+        Assert.NotEmpty(art)
+        Assert.All(art, Sub(a) Assert.True(File.Exists(root & a.Name) Or File.Exists(root & a.ID & Path.GetExtension(a.Name))))
+
+        ' Options > Print Cards lists the downloaded game and fetches it again.
+        Dim printing As New frmSelectPrintGame
+        Harness.AnswerDialogs(Sub() printing.Show())
+        Assert.Equal(1, printing.GameList.Items.Count)
+        Assert.True(printing.DownloadGame(CStr(g.ID)))
+        Assert.Equal(g.ID, BingoGame.ID)
+        printing.Dispose()
 
         ' A damaged track file fails.
         Dim track = g.Rounds(0).Magazine(0)
