@@ -15,7 +15,9 @@ Public Module Harness
             IO.Directory.CreateDirectory("C:\BrilaLin\bingo\" & folder)
         Next
         BingoProperties = New Properties().Load()
+        ' As after the first start, which keeps the machine ID it started on.
         BingoProperties.Items("OldMachineID") = BingoProperties.MachineID
+        BingoProperties.Save()
     End Sub
 
     ''' <summary>

@@ -56,4 +56,34 @@ Public Class WindowTests
         BingoProperties("AlertOnError") = "false"
         Assert.Equal("Needle skipped", shown)
     End Sub
+
+    <Fact>
+    Public Sub StartListsThePlayableGamesAndSetsAsideTheRest()
+        Dim folder As String = "C:\BrilaLin\bingo\games\"
+        For Each old In Directory.GetFiles(folder)
+            File.Delete(old)
+        Next
+        MakeGame(9201).Save()
+        Dim foreign = MakeGame(9202)
+        foreign.MachineID = "another computer"
+        foreign.Save()
+        Dim expired = MakeGame(9203)
+        expired.DateExpired = "01/01/2020"
+        expired.Save()
+        Dim played = MakeGame(9204)
+        played.Finish()
+        played.DateStarted = Now
+        played.Save()
+        File.WriteAllText(folder & "9205.game", "not a game")
+
+        Dim f As New frmOne
+        Harness.AnswerDialogs(Sub() f.Show())
+        Assert.Equal(1, f.GameGrid.Items.Count)
+        Assert.Equal(9201, FileGames.Games.Single.ID)
+        Assert.True(File.Exists(folder & "9202.game.invalidID"))
+        Assert.True(File.Exists(folder & "9203.game.expired"))
+        Assert.True(File.Exists(folder & "9204.game.played"))
+        Assert.True(File.Exists(folder & "9205.game.corruptFile"))
+        f.Dispose()
+    End Sub
 End Class
