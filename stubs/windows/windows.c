@@ -6,7 +6,10 @@
  *    calls that take a path and turns every '\' into '/' before calling
  *    the real function, so "C:\BrilaLin\bingo\data1" is the folder
  *    "C:/BrilaLin/bingo/data1" under the working folder. mkdir of such a
- *    path also makes its parent folders, like mkdir -p.
+ *    path also makes its parent folders, like mkdir -p. Names match in any
+ *    case, and C:\ paths that Mono shortens to "/..." are found there too;
+ *  - a URL started as a program opens in the browser (xdg-open), as
+ *    Process.Start of a URL does on Windows.
  *
  * Build:
  *   gcc -shared -fPIC -O2 -o stubs/windows/libkernel32.so stubs/windows/windows.c -ldl
@@ -320,10 +323,33 @@ EXPORT int rmdir(const char *path)
     return real_rmdir(fix(path, b));
 }
 
+/* Windows opens a URL given as a program in the default browser; Mono takes it
+ * for a file name (relative, so with a folder before it). Such a "program"
+ * counts as there, and starting it runs xdg-open with the URL. */
+static const char *url_of(const char *path)
+{
+    const char *u = path ? strstr(path, "://") : NULL;
+
+    if (!u)
+        return NULL;
+    while (u > path && u[-1] != '/')
+        u--;
+    return u;
+}
+
+static int open_url(const char *path)
+{
+    char *const args[] = {"xdg-open", (char *)url_of(path), NULL};
+
+    return execvp("xdg-open", args);
+}
+
 EXPORT int access(const char *path, int mode)
 {
     char b[PATH_MAX];
     REAL(access);
+    if (url_of(path))
+        return 0;
     return real_access(fix(path, b), mode);
 }
 
@@ -331,6 +357,11 @@ EXPORT int stat(const char *path, struct stat *st)
 {
     char b[PATH_MAX];
     REAL(stat);
+    if (url_of(path)) {
+        memset(st, 0, sizeof *st);
+        st->st_mode = S_IFREG | 0755;
+        return 0;
+    }
     return real_stat(fix(path, b), st);
 }
 
@@ -338,6 +369,8 @@ EXPORT int execve(const char *path, char *const argv[], char *const envp[])
 {
     char b[PATH_MAX];
     REAL(execve);
+    if (url_of(path))
+        return open_url(path);
     return real_execve(fix(path, b), argv, envp);
 }
 
@@ -345,6 +378,8 @@ EXPORT int execv(const char *path, char *const argv[])
 {
     char b[PATH_MAX];
     REAL(execv);
+    if (url_of(path))
+        return open_url(path);
     return real_execv(fix(path, b), argv);
 }
 

@@ -86,4 +86,15 @@ Public Class WindowTests
         Assert.True(File.Exists(folder & "9205.game.corruptFile"))
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ALinkOpensInTheBrowser()
+        File.Delete("browser.log")
+        LaunchBrowser(BingoProperties("BuyGamesURL"))
+        For i As Integer = 1 To 200
+            If File.Exists("browser.log") AndAlso File.ReadAllText("browser.log").Contains("BuyGames") Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Assert.Equal(BingoProperties("BuyGamesURL"), File.ReadAllText("browser.log").Trim)
+    End Sub
 End Class
