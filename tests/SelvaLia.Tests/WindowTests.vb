@@ -97,4 +97,21 @@ Public Class WindowTests
         Next
         Assert.Equal(BingoProperties("BuyGamesURL"), File.ReadAllText("browser.log").Trim)
     End Sub
+
+    <Fact>
+    Public Sub TheDialogsNothingOpensYetReturnTheirAnswer()
+        Dim clear As New frmClear
+        Dim result As DialogResult
+        Harness.AnswerDialogs(Sub() result = clear.ShowDialog(), Sub(d) clear.bt2.PerformClick())
+        Assert.Equal(DialogResult.OK, result)
+        Assert.True(clear.bClearAuto And Not clear.bClearAll And Not clear.bClearManual)
+
+        Dim folder As New frmAddFolder
+        Harness.AnswerDialogs(Sub() result = folder.ShowDialog(), Sub(d)
+                                                                      folder.txtNewMusicPath.Text = "C:\Music"
+                                                                      folder.btOK.PerformClick()
+                                                                  End Sub)
+        Assert.Equal(DialogResult.OK, result)
+        Assert.Equal("C:\Music", folder.txtNewMusicPath.Text)
+    End Sub
 End Class
