@@ -6,4 +6,4 @@ CLOUD_PORT="${CLOUD_PORT:-8888}"
 source "$ROOT/stubs/env.sh"
 cd "$WORK"
 mono "$BUILD/app/SelvaLia.exe"
-kill $CLOUD_PID 2>/dev/null
+kill $CLOUD_PID $XVFB_PID 2>/dev/null
