@@ -156,4 +156,24 @@ Public Class GameTests
             f.Dispose()
         Next
     End Sub
+
+    <Fact>
+    Public Sub APreviewPlaysTenSecondClipsFromTheStartAndSavesNothing()
+        Dim g = MakeGame(9005)
+        bPreview = True
+        Try
+            Dim r As New Round With {.ClipLength = 30, .ClipPlayStart = "Hook"}
+            Dim f As New frmRoundOptions
+            f.Fill(1, r)
+            f.Show()
+            f.UpdateRound(r)
+            Assert.Equal(10, r.ClipLength)
+            Assert.Equal("Start", r.ClipPlayStart)
+            f.Dispose()
+            g.Save()
+            Assert.False(File.Exists(g.FileName()))
+        Finally
+            bPreview = False
+        End Try
+    End Sub
 End Class
