@@ -113,7 +113,7 @@ Namespace Encryption
         End Function
 
         Public Function Encrypt(ByVal d As Data) As Data
-            Return Encrypt(New MemoryStream(d.Bytes), Key)
+            Return Encrypt(d, Key)
         End Function
         Public Function Encrypt(ByVal d As Data, ByVal k As Data) As Data
             Return Encrypt(New MemoryStream(d.Bytes), k)

@@ -35,12 +35,13 @@ Public Class MyWebServer
         Dim status As Integer = 200
         Try
             Dim local As String = Uri.UnescapeDataString(context.Request.Url.AbsolutePath).TrimStart("/"c)
+            Dim file As String = mRoot & local.Replace("/", "\")
             If local = "screen" Then
                 status = AnswerScreen(context.Request.QueryString("id"), body)
-            ElseIf local.Split("/"c, "\"c).Contains("..") OrElse Not File.Exists(mRoot & local.Replace("/", "\")) Then
+            ElseIf local.Split("/"c, "\"c).Contains("..") OrElse Not IO.File.Exists(file) Then
                 status = 404
             Else
-                body = File.ReadAllBytes(mRoot & local.Replace("/", "\"))
+                body = IO.File.ReadAllBytes(file)
                 context.Response.ContentType = System.Web.MimeMapping.GetMimeMapping(local)
             End If
         Catch ex As Exception

@@ -52,7 +52,9 @@ Public Class _Screens
     End Function
 
     Public Sub save()
-        Dim kept As New _Screens With {.Items = Items.FindAll(Function(s) s.Save)}
+        ' A copy, not a New one, which would read the file first.
+        Dim kept As _Screens = DirectCast(MemberwiseClone(), _Screens)
+        kept.Items = Items.FindAll(Function(s) s.Save)
         kept.WriteFile(FileName())
     End Sub
 End Class

@@ -41,25 +41,23 @@ Public Class frmGame
                 SendScreenClose()
                 OpenScreen()
             End If
-            Dim f As New frmRoundOptions
-            f.Fill(BingoGame.CurrentRoundIndex, BingoGame.CurrentRound)
-            If underway Then f.LockForm(True)
-            Select Case f.ShowDialog(Me)
-                Case DialogResult.OK
-                    f.UpdateRound(BingoGame.CurrentRound)
-                    ShowTitle = f.chkTitleHint.Checked
-                    ShowArtist = f.chkArtistHint.Checked
-                    ShowColumn = f.chkColumnHint.Checked
-                    f.Dispose()
-                    Exit Do
-                Case DialogResult.Ignore
-                    BingoGame.CurrentRoundIndex -= 1
-                    underway = False
-                    f.Dispose()
-                Case Else
-                    f.Dispose()
-                    Return False
-            End Select
+            Using f As New frmRoundOptions
+                f.Fill(BingoGame.CurrentRoundIndex, BingoGame.CurrentRound)
+                If underway Then f.LockForm(True)
+                Select Case f.ShowDialog(Me)
+                    Case DialogResult.OK
+                        f.UpdateRound(BingoGame.CurrentRound)
+                        ShowTitle = f.chkTitleHint.Checked
+                        ShowArtist = f.chkArtistHint.Checked
+                        ShowColumn = f.chkColumnHint.Checked
+                        Exit Do
+                    Case DialogResult.Ignore
+                        BingoGame.CurrentRoundIndex -= 1
+                        underway = False
+                    Case Else
+                        Return False
+                End Select
+            End Using
         Loop
         If Not underway Then DrawCue()
         BingoGame.Save()
