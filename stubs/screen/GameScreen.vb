@@ -1,8 +1,8 @@
 ' Stand-in for the game screen program, a host that can't be had here. Run as
 ' GameScreen.exe URL, like the real one: it records the URL in screen.log of the working folder,
-' loads the page, the screen's xid script and the game state (/screen?id=ID) once, as a screen
-' does, records each status there and keeps the state in screen-state.txt, and then stays open
-' until it is closed. stubs/env.sh bundles it into a native program with mkbundle, so that it
+' loads the page and the screen's xid script once, and then asks for the game state (/screen?id=ID)
+' every second until it is closed, as the page does; it records each status there and keeps the
+' latest state in screen-state.txt. stubs/env.sh bundles it into a native program with mkbundle, so that it
 ' runs under its own process name, as the real program does.
 Imports System.IO
 Imports System.Net
@@ -15,8 +15,10 @@ Module GameScreen
         Dim id As String = url.Substring(url.IndexOf("xid=") + 4)
         Fetch("page", page, "screen-page.htm")
         Fetch("script", New Uri(page, "xid" & id & ".js"), "screen-xid.js")
-        Fetch("state", New Uri(page, "screen?id=" & id), "screen-state.txt")
-        Threading.Thread.Sleep(Threading.Timeout.Infinite)
+        Do
+            Fetch("state", New Uri(page, "screen?id=" & id), "screen-state.txt")
+            Threading.Thread.Sleep(1000)
+        Loop
     End Sub
 
     ''' <summary>

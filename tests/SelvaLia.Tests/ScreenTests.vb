@@ -78,14 +78,15 @@ Public Class ScreenTests
         Screens.Items.Clear()
         BingoProperties("WebBrowser") = "C:\Program Files (x86)\DJ Bingo\GameScreen.exe"
         File.Delete("screen.log")
+        File.Delete("screen-state.txt")
         File.WriteAllText(BingoProperties("WebServerRoot") & "gamescreen.htm", "<html></html>")
         Dim f As New frmGame
         Harness.AnswerDialogs(Sub()
                                   f.Show()
                                   For i As Integer = 1 To 300
                                       Application.DoEvents()
-                                      If File.Exists("screen.log") AndAlso File.ReadAllText("screen.log").Contains("state") Then Exit For
-                                      Threading.Thread.Sleep(20)
+                                      If RoundShown() Then Exit For
+                                      Threading.Thread.Sleep(50)
                                   Next
                               End Sub, Sub(d)
                                            If TypeOf d Is frmRoundOptions Then DirectCast(d, frmRoundOptions).btClose.PerformClick()
@@ -95,7 +96,7 @@ Public Class ScreenTests
         Assert.True(File.Exists(BingoProperties("WebServerRoot") & "xid" & s.ID & ".js"))
         Assert.Contains("gamescreen.htm?xid=" & s.ID, File.ReadAllText("screen.log"))
         Assert.Contains("page 200" & vbLf & "script 200" & vbLf & "state 200", File.ReadAllText("screen.log"))
-        Assert.Contains("""Round"":""Round 1""", XMLUtil.Decrypt(File.ReadAllText("screen-state.txt"), s.Key, s.IV))
+        Assert.True(RoundShown())
         f.Close()
 
         SendScreenClose()
@@ -105,4 +106,17 @@ Public Class ScreenTests
         Assert.Empty(Directory.GetFiles("C:\BrilaLin\bingo\art", "xid*.js"))
         bHtmlGameScreen = False
     End Sub
+
+    ''' <summary>
+    ''' Whether the latest state the screen program read carries the first round; a file it is
+    ''' still writing doesn't decrypt.
+    ''' </summary>
+    Private Function RoundShown() As Boolean
+        Try
+            Dim s = Screens.Items.Single
+            Return XMLUtil.Decrypt(File.ReadAllText("screen-state.txt"), s.Key, s.IV).Contains("""Round"":""Round 1""")
+        Catch
+            Return False
+        End Try
+    End Function
 End Class
