@@ -60,6 +60,9 @@ Public Class frmGame
             End Using
         Loop
         If Not underway Then DrawCue()
+        For i As Integer = 0 To BingoGame.CurrentSongIndex
+            lstPlayed.Items.Insert(0, SongText(BingoGame.CurrentRound.Magazine(BingoGame.CueIndex(i))))
+        Next
         BingoGame.Save()
         ShowGame()
         Return True

@@ -117,6 +117,7 @@ Public Class GameTests
         f.DrawCue()
         f.NextSong()
         f.NextSong()
+        Dim played = f.lstPlayed.Items.Cast(Of String).ToList
         f.Dispose()
         Dim cue = g.CueIndex.ToList
 
@@ -128,6 +129,8 @@ Public Class GameTests
         Assert.Equal(1, resumed.CurrentSongIndex)
         Assert.Equal(cue, resumed.CueIndex)
         Assert.True(resumed.CurrentSong.Played)
+        Assert.Equal(2, played.Count)
+        Assert.Equal(played, f2.lstPlayed.Items.Cast(Of String))
         f2.Dispose()
     End Sub
 
