@@ -56,10 +56,11 @@ Partial Public Class MyWebClient
     End Function
 
     ''' <summary>
-    ''' Sends the request and returns the response body, or Nothing when it failed.
+    ''' Sends the request and returns the response body; when the request or the response failed,
+    ''' throws with LastError.
     ''' </summary>
     Function DownloadString() As String
-        If Not Connect() Then Return Nothing
+        If Not Connect() Then Throw New Exception(LastError)
         mData = Nothing
         Try
             DoThread(AddressOf DoDownloadToString)

@@ -99,6 +99,24 @@ Public Class CloudTests
     End Sub
 
     <Fact>
+    Public Sub WithTheCloudUnreachableTheFailedRequestIsReported()
+        Dim service As String = BingoProperties("WebService")
+        BingoProperties("WebService") = "http://localhost:1/bingo/WebService"
+        Dim shown As String = Nothing
+        Try
+            ' Mono's message box keeps its text in msgbox_text.
+            Harness.AnswerDialogs(Sub() Assert.Null(New GameList().Download()),
+                                  Sub(d)
+                                      shown = d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d)
+                                      d.Close()
+                                  End Sub)
+        Finally
+            BingoProperties("WebService") = service
+        End Try
+        Assert.StartsWith("Error getting request http://localhost:1/bingo/WebService" & vbNewLine, shown)
+    End Sub
+
+    <Fact>
     Public Sub SoftCardMessagesGoToTheOutbox()
         MakeGame()
         Dim f As New frmSoftCard
