@@ -2,8 +2,8 @@
 ' GameScreen.exe URL, like the real one: it records the URL in screen.log of the working folder,
 ' loads the page and the screen's xid script once, and then asks for the game state (/screen?id=ID)
 ' every second until it is closed, as the page does; it records each status there and keeps the
-' latest state in screen-state.txt. stubs/env.sh bundles it into a native program with mkbundle, so that it
-' runs under its own process name, as the real program does.
+' latest state in screen-state.txt. stubs/env.sh bundles it into a native program with mkbundle,
+' so that it runs under its own process name, as the real program does.
 Imports System.IO
 Imports System.Net
 
