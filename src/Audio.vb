@@ -50,6 +50,8 @@ Public Class Audio
             ErrorMsg("File Missing! >" & FilePath & "<", "", False, False)
             Return False
         End If
+        ' A track that played to its end is no longer playing, but its stream is still held.
+        If strm <> 0 Then Bass.BASS_StreamFree(strm)
         strm = 0
         _AudioPath = FilePath.ToLower
         Try
@@ -225,7 +227,7 @@ Public Class Audio
             End If
             Return True
         Catch ex As Exception
-            ErrorMsg("Download Error: " & _AudioPath & " " & ex.Message, ex.StackTrace, False, False)
+            ErrorMsg("Download Error: " & _filePath & " " & ex.Message, ex.StackTrace, False, False)
             Return False
         End Try
 

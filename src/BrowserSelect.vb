@@ -40,10 +40,14 @@ Public Class BrowserSelect
     End Sub
 
     ''' <summary>
-    ''' Results are added to lPaths without clearing it, so repeated searches accumulate. The first
+    ''' Each search starts from an empty lPaths, with OK and Find Path off while it runs. The first
     ''' match becomes browserPath.
     ''' </summary>
     Public Sub Search()
+        lPaths.Items.Clear()
+        browserPath = Nothing
+        OK_Button.Enabled = False
+        bSearch.Enabled = False
         fwait = New Wait()
         fwait.Show()
         fwait.Refresh()
@@ -66,6 +70,7 @@ Public Class BrowserSelect
             browserPath = lPaths.SelectedItem
         End If
         fwait.Close()
+        bSearch.Enabled = True
     End Sub
 
     Public Sub GetFiles(ByVal folder As String, ByVal filter As String)

@@ -33,7 +33,7 @@ Public Class PlayedHistory
     End Sub
     Public Sub AddStart(ByVal game As Game)
         Dim gh As New GameHistory(game)
-        gh.DateStart = DateTime.Now.ToString("yyyy-MM-dd h:mm:ss", CultureInfo.InvariantCulture)
+        gh.DateStart = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
         Games.Add(gh)
         Save()
     End Sub
@@ -42,7 +42,7 @@ Public Class PlayedHistory
         ' and does not save.
         If d <> Nothing Then
             Dim gh As New GameHistory(game)
-            gh.DateEnd = d.ToString("yyyy-MM-dd h:mm:ss", CultureInfo.InvariantCulture)
+            gh.DateEnd = d.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
             Games.Add(gh)
             Save()
         End If
@@ -50,7 +50,7 @@ Public Class PlayedHistory
     Public Sub AddPreview(ByVal game As Game)
         Dim d As DateTime = DateTime.Now
         Dim gh As New GameHistory(game)
-        gh.DatePreview = d.ToString("yyyy-MM-dd h:mm:ss", CultureInfo.InvariantCulture)
+        gh.DatePreview = d.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
         Games.Add(gh)
         Save()
     End Sub
@@ -123,7 +123,7 @@ Public Class ErrorInstance
     <DataMember()>
     Public Message As String
     <DataMember()>
-    Public When1 As String = DateTime.Now.ToString("yyyy-MM-dd h:mm:ss", CultureInfo.InvariantCulture)
+    Public When1 As String = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
     <DataMember()>
     Public Notes As String = ""
     Public Sub New(ByVal Mess As String)

@@ -119,8 +119,7 @@ Public Class Game
             If CurrentRoundIndex = 0 Then
                 Return Rounds.Item(0)
             ElseIf CurrentRoundIndex > Rounds.Count Then
-                CurrentRoundIndex = Rounds.Count
-                Return Rounds.Item(CurrentRoundIndex - 1)
+                Return Rounds.Item(Rounds.Count - 1)
             Else
                 Return Rounds.Item(CurrentRoundIndex - 1)
             End If
@@ -255,7 +254,7 @@ Public Class Game
                     End If
                 Next
             Next
-            wait.Hide()
+            wait.Close()
 
             ' Wrap it up
             If cntFail = 0 And cntCorrupted = 0 Then
@@ -284,6 +283,7 @@ Public Class Game
                 frm.RichText.Text = errormessage.ToString
             End If
             frm.ShowDialog()
+            frm.Dispose()
         Catch
         End Try
 

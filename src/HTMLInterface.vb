@@ -61,22 +61,23 @@ Class HTMLInterface
         Return name
     End Function
     ''' <summary>
-    ''' Each value is placed verbatim between single quotes, so the page always receives strings.
+    ''' Each value is escaped for a script string between single quotes, so the page always receives
+    ''' strings, whatever they hold.
     ''' </summary>
     Function javascript() As String
         Dim js As String
         js = "var gameinterface={" + vbNewLine
-        js = js + "getIdentifier: function () { return '" + getIdentifier() + "'; }," + vbNewLine
-        js = js + "getIV: function () { return '" + getIV() + "'; }," + vbNewLine
-        js = js + "getKey: function () { return '" + getKey() + "'; }," + vbNewLine
-        js = js + "getName: function () { return '" + getName() + "'; }," + vbNewLine
-        js = js + "getBrand: function () { return '" + getBrand() + "'; }," + vbNewLine
-        js = js + "getBrandCode: function () { return '" + getBrandCode() + "'; }," + vbNewLine
+        js = js + "getIdentifier: function () { return '" + System.Web.HttpUtility.JavaScriptStringEncode(getIdentifier()) + "'; }," + vbNewLine
+        js = js + "getIV: function () { return '" + System.Web.HttpUtility.JavaScriptStringEncode(getIV()) + "'; }," + vbNewLine
+        js = js + "getKey: function () { return '" + System.Web.HttpUtility.JavaScriptStringEncode(getKey()) + "'; }," + vbNewLine
+        js = js + "getName: function () { return '" + System.Web.HttpUtility.JavaScriptStringEncode(getName()) + "'; }," + vbNewLine
+        js = js + "getBrand: function () { return '" + System.Web.HttpUtility.JavaScriptStringEncode(getBrand()) + "'; }," + vbNewLine
+        js = js + "getBrandCode: function () { return '" + System.Web.HttpUtility.JavaScriptStringEncode(getBrandCode()) + "'; }," + vbNewLine
         ' The script-side log only echoes its argument and never reaches the console.
         js = js + "log: function (mess) { return mess; }," + vbNewLine
-        js = js + "getInitialization: function () { return '" + getInitialization() + "'; }," + vbNewLine
-        js = js + "getFadeTiming: function () { return '" + getFadeTiming() + "'; }," + vbNewLine
-        js = js + "getStopWatchAdjust: function () { return '" + getStopWatchAdjust() + "'; }," + vbNewLine
+        js = js + "getInitialization: function () { return '" + System.Web.HttpUtility.JavaScriptStringEncode(getInitialization()) + "'; }," + vbNewLine
+        js = js + "getFadeTiming: function () { return '" + System.Web.HttpUtility.JavaScriptStringEncode(getFadeTiming()) + "'; }," + vbNewLine
+        js = js + "getStopWatchAdjust: function () { return '" + System.Web.HttpUtility.JavaScriptStringEncode(getStopWatchAdjust()) + "'; }," + vbNewLine
         js = js + "getWindowControl: function () { return 'true'; }," + vbNewLine
         ' The last member takes no trailing comma.
         js = js + "getTestText: function () { return 'Hello from Javascript!'; }" + vbNewLine

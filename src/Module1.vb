@@ -43,6 +43,7 @@ Module Module1
         If Count > remainder.Count Then
             'danger
             MsgBox("Magazine for round has too few Tracks.")
+            Count = remainder.Count
         End If
         For i = 1 To Count
             loc = rand.Next(remainder.Count)
@@ -131,7 +132,7 @@ Module Module1
     End Function
     Public Function AudioTest(ByVal _path As String) As Boolean
         'return true if doesn't fail
-        fAudio._audio.Play(_path, False, 0, "")
+        If Not fAudio._audio.Play(_path, False, 0, "") Then Return False
         If fAudio._audio.strm = 0 Then
             Return False
         Else
@@ -147,7 +148,8 @@ Module Module1
         Dim di As New DirectoryInfo(dir)
         If Not di.Exists Then di.Create()
         ' Only the first file's base name is used, and the test always plays it with an .mp3
-        ' extension.
+        ' extension. With no file there is nothing to play, and the test fails.
+        If di.GetFiles().Length = 0 Then Return ""
         Dim FileName = IO.Path.GetFileNameWithoutExtension(di.GetFiles()(0).FullName)
         Dim soundPath = Path.Combine(dir, FileName & ".mp3")
         Return soundPath
@@ -162,7 +164,7 @@ Module Module1
         If di.Exists Then
             Dim sw As System.IO.StreamWriter
             Try
-                sw = My.Computer.FileSystem.OpenTextFileWriter("c:\brilalin\log\BrilaLin.log", True)
+                sw = My.Computer.FileSystem.OpenTextFileWriter("c:\brilalin\bingo\log\BrilaLin.log", True)
                 sw.WriteLine(DateTime.Now.ToString() & " " & message)
                 sw.Close()
             Catch ex As Exception

@@ -73,9 +73,9 @@ Partial Public Class MyWebClient
                 ' not characters.
                 Dim buffer As Byte() = System.Text.Encoding.GetEncoding(1252).GetBytes(mPost)
                 mRequest.ContentLength = buffer.Length
-                Dim PostStream As System.IO.Stream = mRequest.GetRequestStream()
-                PostStream.Write(buffer, 0, buffer.Length)
-                PostStream.Close()
+                Using PostStream As System.IO.Stream = mRequest.GetRequestStream()
+                    PostStream.Write(buffer, 0, buffer.Length)
+                End Using
             End If
         Catch ex As Exception
             mRequest = Nothing
@@ -188,18 +188,21 @@ Partial Public Class MyWebClient
             mData = ""
             Dim inStream = mResponse.GetResponseStream()
             Dim Buffer(1024) As Byte
+            ' One decoder for the whole body keeps a character split between two reads whole.
+            Dim decoder = System.Text.Encoding.UTF8.GetDecoder()
+            Dim chars(1024) As Char
             Dim bytesRead As Integer
             bytesRead = inStream.Read(Buffer, 0, 1024)
             Do While (bytesRead > 0)
-                mData += System.Text.Encoding.UTF8.GetString(Buffer, 0, bytesRead)
+                mData += New String(chars, 0, decoder.GetChars(Buffer, 0, bytesRead, chars, 0))
                 bytesRead = inStream.Read(Buffer, 0, 1024)
             Loop
             inStream.Close()
         Catch ex As Exception
             mData = Nothing
             Log("Error downloading " + mURL, ex)
-            ' Unlike DoDownload, this rethrows after logging.
-            Throw (ex)
+            ' Unlike DoDownload, the failure goes on: DownloadString throws it on the caller's thread.
+            LastError = "Error downloading " + mURL + vbNewLine + ex.Message
         Finally
             ThreadDone = True
         End Try

@@ -56,8 +56,8 @@ Partial Public Class MyWebClient
     End Function
 
     ''' <summary>
-    ''' Sends the request and returns the response body; when the request or the response failed,
-    ''' throws with LastError.
+    ''' Sends the request and returns the response body; when the request, the response or the read
+    ''' failed, throws with LastError.
     ''' </summary>
     Function DownloadString() As String
         If Not Connect() Then Throw New Exception(LastError)
@@ -67,6 +67,7 @@ Partial Public Class MyWebClient
         Finally
             mResponse.Close()
         End Try
+        If mData Is Nothing Then Throw New Exception(LastError)
         Return mData
     End Function
 

@@ -82,7 +82,7 @@ Public Module XMLUtil
         Dim fstream As FileStream = fInfo.OpenRead()
 
         Dim writer As New FileInfo(cypherfile)
-        Dim outstream As FileStream = writer.OpenWrite()
+        Dim outstream As FileStream = writer.Create()
         Dim CypherText As Data
         Dim aes As New Symmetric(Symmetric.Provider.Rijndael, True)
         aes.KeySizeBytes = 16

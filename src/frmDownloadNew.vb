@@ -189,8 +189,9 @@ Public Class frmDownloadNew
                         ' The old game file is kept under a .recalled suffix rather than deleted.
                         file.MoveTo(file.FullName & ".recalled")
                         ' With Cost 0, fetching an updated version of an already scheduled game
-                        ' does not charge a credit.
-                        Call DownloadGame(CloudGame.GameID, GetVenueByName(filegame.Venue), filegame.Occasion, filegame.DateScheduled, 0)
+                        ' does not charge a credit. When no updated game comes, the old file is
+                        ' put back.
+                        If Not DownloadGame(CloudGame.GameID, GetVenueByName(filegame.Venue), filegame.Occasion, filegame.DateScheduled, 0) OrElse BingoGame Is Nothing Then file.MoveTo(filegame.FileName)
                         bGetOne = True
                     End If
                 End If
@@ -715,7 +716,7 @@ Public Class frmDownloadNew
             Dim fi As New IO.FileInfo(diskfile)
             ' The file is fetched when it is absent, or when its size or modified time differs
             ' from the cloud copy.
-            If Not fi.Exists OrElse f.Size <> fi.Length OrElse DateTime.Parse(f.ModifiedDate) <> fi.LastWriteTime Then DownloadFile(f, fi)
+            If Not fi.Exists OrElse f.Size <> fi.Length OrElse DateTime.Parse(f.ModifiedDate, System.Globalization.CultureInfo.InvariantCulture) <> fi.LastWriteTime Then DownloadFile(f, fi)
         Next
 
     End Sub
@@ -753,7 +754,7 @@ Public Class frmDownloadNew
             f.ModifiedDate = info.ModifiedDate
             f.Size = info.Size
             f.ID = info.BinaryID
-            If Not fi.Exists OrElse f.Size <> fi.Length OrElse DateTime.Parse(f.ModifiedDate) <> fi.LastWriteTime Then DownloadFile(f, fi)
+            If Not fi.Exists OrElse f.Size <> fi.Length OrElse DateTime.Parse(f.ModifiedDate, System.Globalization.CultureInfo.InvariantCulture) <> fi.LastWriteTime Then DownloadFile(f, fi)
         Next
 
     End Sub

@@ -301,6 +301,7 @@ Public Class frmOne
     ''' </summary>
     Private Sub PlayGame()
         If Not AudioTest() Then
+            bPreview = False
             DoSoundCheck()
             Exit Sub
         End If
@@ -319,6 +320,8 @@ Public Class frmOne
                 Goodbye()
 
             End If
+        Else
+            bPreview = False
         End If
     End Sub
 
@@ -439,7 +442,8 @@ Public Class frmOne
         End If
     End Sub
     Private Sub btG5_Click(sender As System.Object, e As System.EventArgs) Handles btG5.Click
-        ' PlayGame reads this flag and clears it once the game form closes.
+        ' PlayGame reads this flag and clears it once the game form closes, or when the game does
+        ' not start.
         bPreview = True
         PlayGame()
     End Sub

@@ -178,7 +178,7 @@ Public Class frmPrintCards
 
     Private Sub PrintBackHeader(g As Graphics, backChar As String, a As RectangleF)
 
-        Dim _font As New System.Drawing.Font("Open Sans", 14, CType(CInt(Me.Font.Bold), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point)
+        Dim _font As New System.Drawing.Font("Open Sans", 14, If(Me.Font.Bold, System.Drawing.FontStyle.Bold, System.Drawing.FontStyle.Regular), System.Drawing.GraphicsUnit.Point)
         Dim stringFormat As New StringFormat()
         stringFormat.LineAlignment = StringAlignment.Center
         stringFormat.Alignment = StringAlignment.Center
@@ -224,7 +224,7 @@ Public Class frmPrintCards
         Dim _fontArtistBig As New System.Drawing.Font("Open Sans", 8, System.Drawing.GraphicsUnit.Point)
         Dim _fontArtistSmall As New System.Drawing.Font("Open Sans", 9, System.Drawing.GraphicsUnit.Point)
         Dim _fontTitle As New System.Drawing.Font("Open Sans Semibold", 10, System.Drawing.GraphicsUnit.Point)
-        Dim _fontBack As New System.Drawing.Font("Open Sans", 14, CType(CInt(Me.Font.Bold), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point)
+        Dim _fontBack As New System.Drawing.Font("Open Sans", 14, If(Me.Font.Bold, System.Drawing.FontStyle.Bold, System.Drawing.FontStyle.Regular), System.Drawing.GraphicsUnit.Point)
 
         Dim _font As Drawing.Font
         Dim p As New Pen(Color.Black, 0.001)
@@ -479,8 +479,9 @@ Public Class frmPrintCards
     End Function
 
     Function ReformatHeader(ID As Integer)
-        ' The pattern is only digits, so it matches literally as a regex.
-        Return Regex.Replace(tbCardHeader.Text, (0).ToString(IDFormat), ID.ToString(IDFormat))
+        ' The pattern is only digits, so it matches literally as a regex. Only its first match, the
+        ' card ID's place, is replaced.
+        Return New Regex((0).ToString(IDFormat)).Replace(tbCardHeader.Text, ID.ToString(IDFormat), 1)
     End Function
     Private Function FormatFooter(Optional ID As Integer = 0) As String
 

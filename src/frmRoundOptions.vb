@@ -190,7 +190,7 @@ Public Class frmRoundOptions
         Me.GroupBox4.Enabled = Not status
     End Sub
 
-    Private Sub tbInterRound_TextChanged(sender As Object, e As EventArgs) Handles tbInterRound.TextChanged
+    Private Sub tbInterRound_Validating(sender As Object, e As EventArgs) Handles tbInterRound.Validating
         Dim t As New TimeSpan
         If Not TimeSpan.TryParse("0:" & tbInterRound.Text, t) Then
             MsgBox("The value must be mm:ss")
@@ -254,6 +254,7 @@ Public Class frmRoundOptions
 
     Private Sub optionWinFullCover_ToggleStateChanged(sender As Object, args As Telerik.WinControls.UI.StateChangedEventArgs) Handles optionWinFullCover.ToggleStateChanged
         cbProgressive.Enabled = optionWinFullCover.IsChecked
+        If Not optionWinFullCover.IsChecked Then cbProgressive.Checked = False
     End Sub
 
 End Class

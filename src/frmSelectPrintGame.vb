@@ -98,6 +98,7 @@ Skipgame:
             ' Recorded as played only after the print dialog closes.
             PlayedHistory.Load.Add(BingoGame)
             BingoGame = Nothing
+            btDownload.Enabled = True
         Else
             Cursor = Cursors.Default
             MsgBox("Error downloading game", MsgBoxStyle.OkOnly, "Critical Error")

@@ -20,11 +20,22 @@ Public Class frmVerify
 
         End If
     End Sub
+    ' How much of the report the pages so far have printed.
+    Private PrintedChars As Integer = 0
+
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim mFont As New Font("Microsoft San Serif", 10)
-        ' The whole report is drawn once at a 50-unit margin and HasMorePages is left false, so
-        ' printing ends after this page.
-        e.Graphics.DrawString(RichText.Text, New Font(mFont, FontStyle.Regular), Brushes.Black, 50, 50) 'Now print the document
+        Using mFont As New Font("Microsoft San Serif", 10), pFont As New Font(mFont, FontStyle.Regular)
+            ' The report is wrapped inside a 50-unit margin; what does not fit goes on the next
+            ' page.
+            Dim area As New RectangleF(50, 50, e.PageBounds.Width - 100, e.PageBounds.Height - 100)
+            Dim rest As String = RichText.Text.Substring(PrintedChars)
+            Dim chars, lines As Integer
+            e.Graphics.MeasureString(rest, pFont, area.Size, StringFormat.GenericDefault, chars, lines)
+            e.Graphics.DrawString(rest.Substring(0, chars), pFont, Brushes.Black, area) 'Now print the document
+            PrintedChars += chars
+            e.HasMorePages = PrintedChars < RichText.Text.Length
+            If Not e.HasMorePages Then PrintedChars = 0
+        End Using
     End Sub
 
     Private Sub btDownload_Click(sender As Object, e As EventArgs) Handles btDownload.Click

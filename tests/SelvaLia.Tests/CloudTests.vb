@@ -77,6 +77,11 @@ Public Class CloudTests
         Assert.Equal(1, printing.GameList.Items.Count)
         Assert.True(printing.DownloadGame(CStr(g.ID)))
         Assert.Equal(g.ID, BingoGame.ID)
+        ' After the print dialog another game can be chosen.
+        printing.GameList.SelectedIndex = 0
+        Harness.AnswerDialogs(Sub() printing.btDownload.PerformClick())
+        Assert.Null(BingoGame)
+        Assert.True(printing.btDownload.Enabled)
         printing.Dispose()
 
         ' A damaged track file fails.
@@ -114,6 +119,35 @@ Public Class CloudTests
             BingoProperties("WebService") = service
         End Try
         Assert.StartsWith("Error getting request http://localhost:1/bingo/WebService" & vbNewLine, shown)
+    End Sub
+
+    <Fact>
+    Public Sub AStringDownloadKeepsEveryCharacterAndReportsABrokenBody()
+        Dim listener As New Sockets.TcpListener(IPAddress.Loopback, 8097)
+        listener.Start()
+        ' Three bytes a character, so the 1 KB reads split characters; the second body breaks off
+        ' with a chunk size that is not a number.
+        Dim body As String = String.Concat(Enumerable.Repeat("€", 2000))
+        Dim server = Threading.Tasks.Task.Run(Sub()
+                                                   For Each broken In {False, True}
+                                                       Using client = listener.AcceptTcpClient(), stream = client.GetStream()
+                                                           Dim reader As New StreamReader(stream)
+                                                           While reader.ReadLine() <> ""
+                                                           End While
+                                                           Dim bytes = Text.Encoding.UTF8.GetBytes(body)
+                                                           Dim head As String = "HTTP/1.1 200 OK" & vbCrLf & "Connection: close" & vbCrLf & "Transfer-Encoding: chunked" & vbCrLf & vbCrLf & bytes.Length.ToString("x") & vbCrLf
+                                                           Dim answer = Text.Encoding.ASCII.GetBytes(head).Concat(bytes).Concat(Text.Encoding.ASCII.GetBytes(vbCrLf & If(broken, "zz", "0") & vbCrLf & vbCrLf)).ToArray
+                                                           stream.Write(answer, 0, answer.Length)
+                                                       End Using
+                                                   Next
+                                               End Sub)
+        Try
+            Assert.Equal(body, New MyWebClient("http://localhost:8097/whole").DownloadString())
+            Dim failed = Assert.ThrowsAny(Of Exception)(Function() New MyWebClient("http://localhost:8097/broken").DownloadString())
+            Assert.StartsWith("Error downloading http://localhost:8097/broken", failed.Message)
+        Finally
+            listener.Stop()
+        End Try
     End Sub
 
     <Fact>

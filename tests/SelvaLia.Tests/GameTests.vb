@@ -142,6 +142,12 @@ Public Class GameTests
         f.EndGame()
         Assert.True(Game.Load(g.FileName()).Finished)
         Assert.Contains(PlayedHistory.Load().Games, Function(h) h.ID = 9004 And h.DateEnd <> "")
+        ' The last round still shows, and the game stays finished.
+        Assert.Same(g.Rounds(1), g.CurrentRound)
+        Assert.True(g.Finished)
+        ' An afternoon end is told from a morning one.
+        PlayedHistory.Load().AddEnd(g, New Date(2026, 12, 15, 15, 30, 0))
+        Assert.Contains(PlayedHistory.Load().Games, Function(h) h.ID = 9004 And h.DateEnd = "2026-12-15 15:30:00")
     End Sub
 
     <Fact>
@@ -158,6 +164,37 @@ Public Class GameTests
             Assert.Equal(WinTypes.LetterH, back.Win)
             f.Dispose()
         Next
+        ' A progressive Full Cover round changed to another win is no longer progressive.
+        Dim pot As New frmRoundOptions
+        pot.Fill(1, New Round With {.Win = WinTypes.FullHouse, .Progressive = True, .Target = 30})
+        Assert.True(pot.cbProgressive.Checked)
+        pot.optionWinT.IsChecked = True
+        Dim changed As New Round
+        pot.UpdateRound(changed)
+        Assert.False(changed.Progressive)
+        pot.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub APreviewWithoutItsSoundCheckFileOpensTheSoundCheckAndLeavesPlayAGame()
+        Dim one As New frmOne
+        Harness.AnswerDialogs(Sub() one.Show())
+        one.GameSelected(MakeGame(9006))
+        Dim folder As String = Path.Combine(My.Application.Info.DirectoryPath, "soundcheck")
+        Directory.Move(folder, folder & ".away")
+        Dim opened As Form = Nothing
+        Try
+            Harness.AnswerDialogs(Sub() one.btG5.PerformClick(), Sub(d)
+                                                                    If opened Is Nothing Then opened = d
+                                                                    d.Close()
+                                                                End Sub)
+        Finally
+            Directory.Delete(folder, True)
+            Directory.Move(folder & ".away", folder)
+        End Try
+        Assert.IsType(Of frmSoundCheck)(opened)
+        Assert.False(bPreview)
+        one.Dispose()
     End Sub
 
     <Fact>

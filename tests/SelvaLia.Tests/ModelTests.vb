@@ -22,6 +22,8 @@ Public Class ModelTests
         File.WriteAllBytes("C:\BrilaLin\bingo\xml\clear.bin", clear)
         Dim key As String = XMLUtil.SaveNew("C:\BrilaLin\bingo\xml\clear.bin", "C:\BrilaLin\bingo\xml\clear.mp3e")
         Assert.Equal(clear, XMLUtil.LoadByte("C:\BrilaLin\bingo\xml\clear.mp3e", key))
+        ' An older, longer file of the same name is replaced whole.
+        File.WriteAllBytes("C:\BrilaLin\bingo\xml\clear.mp3eb", New Byte(9999) {})
         key = XMLUtil.SaveBinary("C:\BrilaLin\bingo\xml\clear.bin", "C:\BrilaLin\bingo\xml\clear.mp3eb")
         Assert.Equal(clear, XMLUtil.LoadBinary("C:\BrilaLin\bingo\xml\clear.mp3eb", key))
         ' Another key does not give the clear bytes back.
@@ -84,6 +86,9 @@ Public Class ModelTests
     <Fact>
     Public Sub PicksAreDistinctAndInRange()
         Dim picks = GetPicks(New Random(7), 5, 10, 5)
+        Assert.Equal({10, 11, 12, 13, 14}, picks.OrderBy(Function(i) i).ToArray)
+        ' Asked for more than the range holds, after the warning it gives the whole range.
+        Harness.AnswerDialogs(Sub() picks = GetPicks(New Random(7), 6, 10, 5))
         Assert.Equal({10, 11, 12, 13, 14}, picks.OrderBy(Function(i) i).ToArray)
     End Sub
 

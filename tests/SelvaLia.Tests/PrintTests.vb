@@ -137,6 +137,18 @@ Public Class PrintTests
     End Sub
 
     <Fact>
+    Public Sub ALongVerifyReportPrintsOnAsManyPagesAsItNeeds()
+        Dim f As New frmVerify
+        f.Show()
+        f.RichText.Text = String.Join(vbCrLf, Enumerable.Range(1, 150).Select(Function(i) "Error: File Not Found C:\BrilaLin\bingo\music\" & i & ".mp3e"))
+        Dim preview As New PreviewPrintController
+        f.PrintDocument1.PrintController = preview
+        AnswerDialogs(Sub() f.btPrint.PerformClick(), AddressOf Answer)
+        Assert.True(preview.GetPreviewPageInfo().Length >= 3)
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ACardIDAlwaysGivesTheSameCellsAndAnotherIDOthers()
         Dim g = MakePrintGame()
         Dim cells = Function(c As Card) String.Join(" ", c.Rounds.SelectMany(Function(r) r.Columns).SelectMany(Function(col) col.Cells).Select(Function(t) t.ID))

@@ -80,6 +80,7 @@ Public Class ScreenTests
         File.Delete("screen.log")
         File.Delete("screen-state.txt")
         File.WriteAllText(BingoProperties("WebServerRoot") & "gamescreen.htm", "<html></html>")
+        BingoProperties("Brand") = "Joe's" & vbCrLf & "Trivia"
         Dim f As New frmGame
         Harness.AnswerDialogs(Sub()
                                   f.Show()
@@ -94,6 +95,9 @@ Public Class ScreenTests
                                        End Sub)
         Dim s = Screens.Items.Single
         Assert.True(File.Exists(BingoProperties("WebServerRoot") & "xid" & s.ID & ".js"))
+        ' The brand is one whole script string.
+        Assert.Matches("getBrand: function \(\) \{ return '([^'\\\r\n]|\\.)*'; \}", File.ReadAllText(BingoProperties("WebServerRoot") & "xid" & s.ID & ".js"))
+        BingoProperties("Brand") = New Properties().Item("Brand")
         Assert.Contains("gamescreen.htm?xid=" & s.ID, File.ReadAllText("screen.log"))
         Assert.Contains("page 200" & vbLf & "script 200" & vbLf & "state 200", File.ReadAllText("screen.log"))
         Assert.True(RoundShown())
@@ -105,6 +109,25 @@ Public Class ScreenTests
         one.CleanUpXID()
         Assert.Empty(Directory.GetFiles("C:\BrilaLin\bingo\art", "xid*.js"))
         bHtmlGameScreen = False
+    End Sub
+
+    <Fact>
+    Public Sub ASearchFindsOnlyTheProgramChosen()
+        Dim folder As String = Path.GetFullPath("programs")
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "GameScreen.exe"), "")
+        Dim f As New BrowserSelect
+        f.Show()
+        f.cbDrive.Items.Add(folder)
+        f.cbDrive.SelectedItem = folder
+        f.bSearch.PerformClick()
+        Assert.Equal(Path.Combine(folder, "GameScreen.exe"), f.browserPath)
+        f.cbBrowser.SelectedItem = "opera"
+        f.bSearch.PerformClick()
+        Assert.Empty(f.lPaths.Items)
+        Assert.Null(f.browserPath)
+        Assert.False(f.OK_Button.Enabled)
+        f.Dispose()
     End Sub
 
     ''' <summary>
