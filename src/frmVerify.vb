@@ -25,9 +25,10 @@ Public Class frmVerify
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Using mFont As New Font("Microsoft San Serif", 10), pFont As New Font(mFont, FontStyle.Regular)
-            ' The report is wrapped inside a 50-unit margin; what does not fit goes on the next
-            ' page.
-            Dim area As New RectangleF(50, 50, e.PageBounds.Width - 100, e.PageBounds.Height - 100)
+            ' The report is wrapped inside a half-inch margin, in points (the page is in hundredths
+            ' of an inch); what does not fit goes on the next page.
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            Dim area As New RectangleF(36, 36, e.PageBounds.Width * 0.72F - 72, e.PageBounds.Height * 0.72F - 72)
             Dim rest As String = RichText.Text.Substring(PrintedChars)
             Dim chars, lines As Integer
             e.Graphics.MeasureString(rest, pFont, area.Size, StringFormat.GenericDefault, chars, lines)
