@@ -104,6 +104,27 @@ Public Class CloudTests
     End Sub
 
     <Fact>
+    Public Sub AnUpdatedGameThatCannotBeHadLeavesTheScheduledOneInPlace()
+        Credits(0)
+        Dim cloud = New GameList().Download(New PlayedHistory().ToString).Games.First(Function(c) c.Name <> "Demo")
+        Dim scheduled = MakeGame(9301)
+        scheduled.GameID = cloud.GameID
+        scheduled.Version = cloud.Version + 1
+        scheduled.Save()
+        FileGames = New GameList
+        FileGames.Games.Add(scheduled)
+        Dim f As New frmDownloadNew
+        ' Yes to the update; the cloud refuses it, as there are no credits.
+        Harness.AnswerDialogs(Sub() f.Show(), Sub(d)
+                                                  d.DialogResult = DialogResult.OK
+                                                  d.Close()
+                                              End Sub)
+        Assert.True(File.Exists(scheduled.FileName()))
+        Assert.False(File.Exists(scheduled.FileName() & ".recalled"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub WithTheCloudUnreachableTheFailedRequestIsReported()
         Dim service As String = BingoProperties("WebService")
         BingoProperties("WebService") = "http://localhost:1/bingo/WebService"
