@@ -149,8 +149,9 @@ Module Module1
         If Not di.Exists Then di.Create()
         ' Only the first file's base name is used, and the test always plays it with an .mp3
         ' extension. With no file there is nothing to play, and the test fails.
-        If di.GetFiles().Length = 0 Then Return ""
-        Dim FileName = IO.Path.GetFileNameWithoutExtension(di.GetFiles()(0).FullName)
+        Dim files = di.GetFiles()
+        If files.Length = 0 Then Return ""
+        Dim FileName = IO.Path.GetFileNameWithoutExtension(files(0).FullName)
         Dim soundPath = Path.Combine(dir, FileName & ".mp3")
         Return soundPath
     End Function

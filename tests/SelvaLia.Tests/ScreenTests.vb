@@ -94,9 +94,10 @@ Public Class ScreenTests
                                            If TypeOf d Is AllowScreenPrompt Then DirectCast(d, AllowScreenPrompt).OK_Button.PerformClick()
                                        End Sub)
         Dim s = Screens.Items.Single
-        Assert.True(File.Exists(BingoProperties("WebServerRoot") & "xid" & s.ID & ".js"))
+        Dim script As String = BingoProperties("WebServerRoot") & "xid" & s.ID & ".js"
+        Assert.True(File.Exists(script))
         ' The brand is one whole script string.
-        Assert.Matches("getBrand: function \(\) \{ return '([^'\\\r\n]|\\.)*'; \}", File.ReadAllText(BingoProperties("WebServerRoot") & "xid" & s.ID & ".js"))
+        Assert.Matches("getBrand: function \(\) \{ return '([^'\\\r\n]|\\.)*'; \}", File.ReadAllText(script))
         BingoProperties("Brand") = New Properties().Item("Brand")
         Assert.Contains("gamescreen.htm?xid=" & s.ID, File.ReadAllText("screen.log"))
         Assert.Contains("page 200" & vbLf & "script 200" & vbLf & "state 200", File.ReadAllText("screen.log"))
