@@ -28,7 +28,7 @@ Public Class AllowScreenPrompt
         Me.Close()
     End Sub
 
-    Private Sub Dialog1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AllowScreenPrompt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Label1.Text = "Do you want to allow game screen named " & screen.Name & " which has ID of " & screen.ID & "?"
     End Sub
 End Class

@@ -1,6 +1,6 @@
 Public Class Card
 
-    Dim __game As Game
+    Dim mGame As Game
 
 
     Private Shared seeds As New Random
@@ -12,14 +12,14 @@ Public Class Card
     Public Sub New(_game As Game, _id As Integer)
         Seed = seeds.Next
         ID = _id
-        __game = _game
+        mGame = _game
         FillCard(_game)
     End Sub
 
     Public Sub New(_game As Game, _id As Integer, _seed As Integer)
         Seed = _seed
         ID = _id
-        __game = _game
+        mGame = _game
         FillCard(_game)
     End Sub
 

@@ -193,7 +193,7 @@ Public Class Game
         Return G.ReadFile(path)
     End Function
 
-    Public Function VerifyMusic(Optional silent As Boolean = False, Optional testAudion As Boolean = True) As Boolean
+    Public Function VerifyMusic(Optional silent As Boolean = False, Optional testAudio As Boolean = True) As Boolean
         Dim rtn As Boolean = False
         Dim errormessage As New System.Text.StringBuilder
         Try
@@ -237,7 +237,7 @@ Public Class Game
                         errormessage.AppendLine()
                     Else
                         File.SetLastAccessTime(fname, Now)
-                        If testAudion Then
+                        If testAudio Then
                             If Not AudioTest(fname, _track.Key) Then
                                 cntCorrupted = cntCorrupted + 1
                                 errormessage.AppendLine("Error: Failed Audio Test - Deleting File")

@@ -34,11 +34,11 @@ End Class
 Partial Public Class MyWebClient
 
     ''' <summary>
-    ''' Reports through ErrorMsg and throws only when thro is True.
+    ''' Reports through ErrorMsg and throws only when throwError is True.
     ''' </summary>
-    Sub Log(message As String, Optional thro As Boolean = False)
+    Sub Log(message As String, Optional throwError As Boolean = False)
         ErrorMsg(message, "", False, False)
-        If thro Then Throw New Exception(message)
+        If throwError Then Throw New Exception(message)
     End Sub
     Sub Log(message As String, e As Exception)
         Log(message + vbNewLine + e.Message, False)

@@ -112,11 +112,11 @@ Friend Class Properties
             If Items.ContainsKey(key) Then
                 Return Items(key)
             End If
-            Dim A As New Properties
-            If A.Items.ContainsKey(key) Then
-                Items(key) = A.Items(key)
+            Dim defaults As New Properties
+            If defaults.Items.ContainsKey(key) Then
+                Items(key) = defaults.Items(key)
                 Save()
-                Return A.Items(key)
+                Return defaults.Items(key)
             End If
             Return ""
         End Get

@@ -173,20 +173,20 @@ Public Class Track
     End Sub
     Private Function CleanTitle(sDisplayTitle As String) As String
         If sDisplayTitle.Contains("[") Then
-            sDisplayTitle = CleanTitle2(sDisplayTitle, "[", "]")
+            sDisplayTitle = RemoveBracketed(sDisplayTitle, "[", "]")
         End If
         If sDisplayTitle.Contains("(") Then
-            sDisplayTitle = CleanTitle2(sDisplayTitle, "(", ")")
+            sDisplayTitle = RemoveBracketed(sDisplayTitle, "(", ")")
         End If
         If sDisplayTitle.StartsWith(" ") Or sDisplayTitle.EndsWith(" ") Then
             sDisplayTitle = sDisplayTitle.Trim
         End If
         Return sDisplayTitle
     End Function
-    Private Function CleanTitle2(input As String, char1 As String, char2 As String) As String
+    Private Function RemoveBracketed(input As String, opener As String, closer As String) As String
         Dim sResult As String = input
-        Dim i1 As Integer = input.IndexOf(char1)
-        Dim i2 As Integer = input.IndexOf(char2)
+        Dim i1 As Integer = input.IndexOf(opener)
+        Dim i2 As Integer = input.IndexOf(closer)
         ' Removes only the first pair, brackets included, and only when the first closer
         ' follows the first opener; "Song (Live) (Mix)" becomes "Song  (Mix)".
         If i1 > -1 And i2 > -1 And i2 > i1 Then
@@ -196,7 +196,7 @@ Public Class Track
     End Function
     Private Function CleanArtist(sDisplayArtist As String) As String
         If sDisplayArtist.Contains("(") Then
-            sDisplayArtist = CleanTitle2(sDisplayArtist, "(", ")")
+            sDisplayArtist = RemoveBracketed(sDisplayArtist, "(", ")")
         End If
         ' Everything from "feat." on is dropped, matched case-insensitively, so "Artist Feat.
         ' X" becomes "Artist" after trimming.

@@ -910,7 +910,7 @@ Public Class frmDownloadNew
         Next
 
     End Sub
-    Private Function set1(tb As Telerik.WinControls.UI.RadTextBox, t As String, ro As Boolean) As Boolean
+    Private Function SetVenueField(tb As Telerik.WinControls.UI.RadTextBox, t As String, ro As Boolean) As Boolean
         ' Read-only fields with no value are hidden, and editable empty fields turn pink. The
         ' function always returns True.
         If ro And t = "" Then
@@ -933,10 +933,10 @@ Public Class frmDownloadNew
             Dim b As Boolean = True
             ' Combo positions are used as indexes into Venues.Venues.
             selectedVenue = Venues.Venues.Item(e.Position)
-            b = b And set1(tbAddress, selectedVenue.Address, BingoUser.isAffiliateUser)
-            b = b And set1(tbCity, selectedVenue.City, BingoUser.isAffiliateUser)
-            b = b And set1(tbState, selectedVenue.State, BingoUser.isAffiliateUser)
-            b = b And set1(tbZip, selectedVenue.Zip, BingoUser.isAffiliateUser)
+            b = b And SetVenueField(tbAddress, selectedVenue.Address, BingoUser.isAffiliateUser)
+            b = b And SetVenueField(tbCity, selectedVenue.City, BingoUser.isAffiliateUser)
+            b = b And SetVenueField(tbState, selectedVenue.State, BingoUser.isAffiliateUser)
+            b = b And SetVenueField(tbZip, selectedVenue.Zip, BingoUser.isAffiliateUser)
             If b Then btNext.Enabled = True
         End If
     End Sub
@@ -947,10 +947,10 @@ Public Class frmDownloadNew
         If Not BingoUser.isAffiliateUser And cbVenue.SelectedIndex = -1 And iStage = 0 Then
             selectedVenue = New Venue
             Dim b As Boolean = BingoUser.isAffiliateUser Or cbVenue.Text = "" Or cbVenue.Text = PlaceholderVenue Or cbVenue.Text = PlaceholderVenueALACARTE
-            set1(tbAddress, "", b)
-            set1(tbCity, "", b)
-            set1(tbState, "", b)
-            set1(tbZip, "", b)
+            SetVenueField(tbAddress, "", b)
+            SetVenueField(tbCity, "", b)
+            SetVenueField(tbState, "", b)
+            SetVenueField(tbZip, "", b)
             cbSave.Visible = (Not BingoUser.isAffiliateUser)
         End If
 

@@ -56,7 +56,7 @@ Public Class frmPrintCards
             If PrintDocument1.PrintController.IsPreview = True Then
                 _id = txtPrintLowest.Text
             Else
-                ' After a real print the last printed ID is written back, which also fires check()
+                ' After a real print the last printed ID is written back, which also fires CheckIDs()
                 ' through TextChanged.
                 txtPrintLowest.Text = (_id - 1)
             End If
@@ -152,7 +152,7 @@ Public Class frmPrintCards
 
     End Sub
 
-    Private Sub PrintRoundHeader(g As Graphics, _round As Round, rr As Integer, a As RectangleF)
+    Private Sub PrintRoundHeader(g As Graphics, _round As Round, roundIndex As Integer, a As RectangleF)
         For c = 0 To 4
 
             ' Takes character c of "BINGO"; the loop bound 4 must match its five letters.
@@ -164,9 +164,9 @@ Public Class frmPrintCards
         stringFormat.LineAlignment = StringAlignment.Center
         stringFormat.Alignment = StringAlignment.Center
 
-        Dim roundname As String = dex(_round.NameEdited)
+        Dim roundname As String = UnescapeAmpersands(_round.NameEdited)
         ' Rounds without a name use their 1-based position, e.g. index 0 prints "Round 1".
-        If roundname Is Nothing Or roundname.Length = 0 Then roundname = "Round " & rr + 1
+        If roundname Is Nothing Or roundname.Length = 0 Then roundname = "Round " & roundIndex + 1
 
         DrawText(g, roundname,
             _font, Brushes.Black,
@@ -236,8 +236,8 @@ Public Class frmPrintCards
             stringFormat.LineAlignment = StringAlignment.Center
             DrawText(g, backChar, _fontBack, Brushes.LightGray, New RectangleF(a.X, a.Y, a.Width, a.Height), stringFormat)
         End If
-        Dim _title As String = dex(_track.DisplayTitle)
-        Dim _artist As String = dex(_track.DisplayArtist)
+        Dim _title As String = UnescapeAmpersands(_track.DisplayTitle)
+        Dim _artist As String = UnescapeAmpersands(_track.DisplayArtist)
         Dim _titleEstimatedHeight As Single
         Dim _artistEstimatedHeightBig As Single
         Dim _artistEstimatedHeightSmall As Single
@@ -466,14 +466,14 @@ Public Class frmPrintCards
 
         ' ID is 0 here on purpose; ReformatHeader replaces that padded zero per card.
         If ckID.Checked Then _header = _header & "Card ID  " & ID.ToString(IDFormat) & " "
-        If ckName.Checked Then _header = _header & dex(BingoGame.Name) & " "
-        If ckOccasion.Checked Then _header = _header & dex(BingoGame.Occasion) & " "
-        If ckVenue.Checked Then _header = _header & "@ " & dex(BingoGame.Venue) & " "
+        If ckName.Checked Then _header = _header & UnescapeAmpersands(BingoGame.Name) & " "
+        If ckOccasion.Checked Then _header = _header & UnescapeAmpersands(BingoGame.Occasion) & " "
+        If ckVenue.Checked Then _header = _header & "@ " & UnescapeAmpersands(BingoGame.Venue) & " "
         If ckSchedDate.Checked Then _header = _header & BingoGame.DateScheduled & " "
 
         Return _header
     End Function
-    Function dex(s As String) As String
+    Function UnescapeAmpersands(s As String) As String
         ' Turns stored "&amp;" back into "&" for printing.
         Return Regex.Replace(s, "&amp;", "&")
     End Function
@@ -518,16 +518,16 @@ Public Class frmPrintCards
     Sub LoadQR()
 
         ' Each event value is URL-encoded so spaces and "&" in names don't break the query string.
-        Dim uu As String = "file://" + BingoProperties.Item("WebServerRoot") + "/qrcodePrinted.htm?"
+        Dim url As String = "file://" + BingoProperties.Item("WebServerRoot") + "/qrcodePrinted.htm?"
 
-        uu = uu & "Name=" & System.Web.HttpUtility.UrlEncode(BingoGame.Name)
-        uu = uu & "&ID=" & System.Web.HttpUtility.UrlEncode(BingoGame.ID)
-        uu = uu & "&Venue=" & System.Web.HttpUtility.UrlEncode(BingoGame.Venue)
-        uu = uu & "&Date=" & System.Web.HttpUtility.UrlEncode(BingoGame.DateScheduled)
-        uu = uu & "&Occasion=" & System.Web.HttpUtility.UrlEncode(BingoGame.Occasion)
-        uu = uu & "&url=" & System.Web.HttpUtility.UrlEncode(BingoGame.SoftCardUrl)
+        url = url & "Name=" & System.Web.HttpUtility.UrlEncode(BingoGame.Name)
+        url = url & "&ID=" & System.Web.HttpUtility.UrlEncode(BingoGame.ID)
+        url = url & "&Venue=" & System.Web.HttpUtility.UrlEncode(BingoGame.Venue)
+        url = url & "&Date=" & System.Web.HttpUtility.UrlEncode(BingoGame.DateScheduled)
+        url = url & "&Occasion=" & System.Web.HttpUtility.UrlEncode(BingoGame.Occasion)
+        url = url & "&url=" & System.Web.HttpUtility.UrlEncode(BingoGame.SoftCardUrl)
 
-        WebView2.LoadUrl(uu)
+        WebView2.LoadUrl(url)
 
     End Sub
 
