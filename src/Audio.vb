@@ -62,8 +62,7 @@ Public Class Audio
             End If
             If strm = 0 Then
                 Me.Status = "Play ERROR!"
-                Dim errcode = -1
-                errcode = Bass.BASS_ErrorGetCode
+                Dim errcode As Integer = Bass.BASS_ErrorGetCode
                 ErrorMsg("Play Error! " & errcode & " in " & _AudioPath, "", False, False)
                 Return False
             End If
@@ -107,13 +106,11 @@ Public Class Audio
     Private Sub DoJumpBySeconds(ByVal value As Integer)
         ' update to changed position
         If Me.bPlaying Then
-            Dim seconds As Integer = value
-
             ' convert seconds to bytes
-            Dim pos As Long = Bass.BASS_ChannelSeconds2Bytes(strm, seconds)
+            Dim pos As Long = Bass.BASS_ChannelSeconds2Bytes(strm, value)
             If (pos > -1) Then
                 ' jump
-                Dim result As Boolean = Bass.BASS_ChannelSetPosition(strm, pos)
+                Bass.BASS_ChannelSetPosition(strm, pos)
             End If
 
             Bass.BASS_ChannelSetAttribute(strm, BASSAttribute.BASS_ATTRIB_VOL, 0)
@@ -177,7 +174,7 @@ Public Class Audio
             Dim pos As Long = Bass.BASS_ChannelSeconds2Bytes(strm, seconds)
             If (pos > -1) Then
                 ' jump
-                Dim result As Boolean = Bass.BASS_ChannelSetPosition(strm, pos)
+                Bass.BASS_ChannelSetPosition(strm, pos)
             End If
         End If
     End Sub
@@ -191,10 +188,7 @@ Public Class Audio
 
     Private Function WriteEncrypted(ByVal _filePath As String, key As String) As String
 
-        Dim fiEncrypted As FileInfo
         Dim decryptedKey = SelvaLia.XMLUtil.Decrypt(key, "", Nothing)
-
-        fiEncrypted = New FileInfo(_filePath)
 
         Dim fiDecrypted As FileInfo
         Dim path As String = TempFile.GetTempFile
@@ -218,8 +212,6 @@ Public Class Audio
 
         Try
             Dim decryptedKey = SelvaLia.XMLUtil.Decrypt(key, "", Nothing)
-            Dim fi As FileInfo
-            fi = New FileInfo(_filePath)
             If _filePath.EndsWith(".mp3eb") Then
                 _fs = XMLUtil.LoadBinary(_filePath, decryptedKey)
             Else

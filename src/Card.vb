@@ -29,9 +29,8 @@ Public Class Card
         ' Never change seed inside same card
         Rounds = New List(Of CardRound)
         Dim Rnd As New Random(Seed)
-        Dim start As Integer = 0
 
-        For r As Integer = start To _game.Rounds.Count - 1
+        For r As Integer = 0 To _game.Rounds.Count - 1
 
             Dim _round As Round = _game.Rounds(r)
             Dim Rows As Integer = _round.Magazine.Count / _round.Columns

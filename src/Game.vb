@@ -155,18 +155,15 @@ Public Class Game
 
 
     Public Function CardSeed(ID As Integer) As Integer
-        Return CType(Math.Floor(CType(GameSeed + ID, Decimal)), Integer)
+        Return GameSeed + ID
     End Function
 
     Public Function GetCard(ByVal ID As String) As Card
 
-        Dim NewCard As Card
-
         If BingoGame.Valid(ID) Then
             Dim CardID As Integer = Integer.Parse(ID)
             Dim CardSeed As Integer = BingoGame.CardSeed(CardID)
-            NewCard = New Card(BingoGame, CardID, CardSeed)
-            Return NewCard
+            Return New Card(BingoGame, CardID, CardSeed)
         Else
             Return Nothing
         End If

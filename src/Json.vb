@@ -36,7 +36,7 @@ Public Class Json(Of T)
     Public Overrides Function ToString() As String
         Dim s As MemoryStream = New MemoryStream
         Try
-            Dim ds As New DataContractJsonSerializer((Me.GetType()))
+            Dim ds As New DataContractJsonSerializer(Me.GetType())
             ds.WriteObject(s, Me)
             Return Text.Encoding.UTF8.GetString(s.ToArray())
         Catch ex As Exception
@@ -78,7 +78,6 @@ Public Class Json(Of T)
                 Dim meta As New MyWebMeta
                 meta.Operation = $"Upload {Me.GetType.Name}"
                 meta.Payload = Me.ToString
-                Dim FileName As String = $"{BingoProperties.BasePath}\WebMeta.json"
 
                 Dim json As String = meta.ToString()
                 Dim wc = New MyWebClient(Global.SelvaLia.BingoProperties.Item("WebService"))
@@ -116,7 +115,6 @@ Public Class Json(Of T)
             Dim OrigRqst As New MyWebMeta
             OrigRqst.Operation = $"Download {Me.GetType.Name}"
             OrigRqst.Payload = payload
-            Dim FileName As String = $"{BingoProperties.BasePath}\WebMeta.json"
 
             Dim json As String = OrigRqst.ToString()
 
@@ -170,8 +168,7 @@ Public Class Json(Of T)
         Try
             Dim ds As New DataContractJsonSerializer(Me.GetType())
             fs = New FileStream(FilePath, FileMode.Open)
-            Dim o As T = CType(ds.ReadObject(fs), T)
-            Return o
+            Return CType(ds.ReadObject(fs), T)
         Finally
             If fs IsNot Nothing Then
                 fs.Close()

@@ -4,12 +4,7 @@ Imports SelvaLia.Encryption
 
 Public Module XMLUtil
     Function Save(ByVal text As String) As String
-        Dim CypherText As String
-        Dim aes As New Symmetric(Symmetric.Provider.Rijndael, True)
-        aes.KeySizeBytes = 16
-        Dim ivDataBytes As Data = aes.RandomInitializationVector
-        CypherText = Encrypt(text)
-        Return CypherText
+        Return Encrypt(text)
 
     End Function
     Public Sub SaveXML(ByVal doc As XmlDocument, ByVal filename As String)
@@ -99,8 +94,7 @@ Public Module XMLUtil
 
 
     Public Function Load(ByVal text As String) As String
-        Dim enc As String = Decrypt(text)
-        Return enc
+        Return Decrypt(text)
     End Function
     Public Function LoadString(ByVal filename As String) As String
         Dim info As New FileInfo(filename)
@@ -136,7 +130,7 @@ Public Module XMLUtil
         Dim info As New FileInfo(filename)
         Dim stream As FileStream = info.OpenRead
         Dim ivbuffer As Byte() = New Byte(15) {}
-        Dim bytesread As Integer = stream.Read(ivbuffer, 0, ivbuffer.Length)
+        stream.Read(ivbuffer, 0, ivbuffer.Length)
         Dim ivData As New Data(ivbuffer)
         Try
             Return DecryptByte(stream, key, ivData.Base64)
@@ -173,8 +167,7 @@ Public Module XMLUtil
     Public Function EncryptData(ByVal PlainText As IO.Stream, Optional ByVal Key64 As String = Nothing, Optional ByVal IV64 As String = Nothing) As Data
         Dim Aes As Symmetric = New Symmetric(Symmetric.Provider.Rijndael, True)
         Aes.IntializationVector = GetIV(IV64)
-        Dim encryptedData As Data = Aes.Encrypt(PlainText, GetKey(Key64))
-        Return encryptedData
+        Return Aes.Encrypt(PlainText, GetKey(Key64))
     End Function
 
     Public Function Decrypt(ByVal CypherText As String, Optional ByVal Key64 As String = Nothing, Optional ByVal IV64 As String = Nothing) As String

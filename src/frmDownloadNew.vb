@@ -182,8 +182,7 @@ Public Class frmDownloadNew
             If filegame.Started() = False Then
                 Dim CloudGame = CheckForRecall(filegame)
                 If CloudGame IsNot Nothing Then
-                    ' 1 is MsgBoxResult.Ok.
-                    If 1 = MsgBox("The Game " & CloudGame.Name & " scheduled for " & filegame.DateScheduled & " has been updated.  " & vbCrLf & " Download the update?", MsgBoxStyle.OkCancel, "Download Updated Game") Then
+                    If MsgBoxResult.Ok = MsgBox("The Game " & CloudGame.Name & " scheduled for " & filegame.DateScheduled & " has been updated.  " & vbCrLf & " Download the update?", MsgBoxStyle.OkCancel, "Download Updated Game") Then
                         ' Rename the old game file
                         Dim file As New IO.FileInfo(filegame.FileName)
                         ' The old game file is kept under a .recalled suffix rather than deleted.
@@ -423,7 +422,6 @@ Public Class frmDownloadNew
         GameList.Items.Clear()
         Dim g As Game
         For Each g In CloudGames.Games
-            Dim title = g
             If g.DateExpired Is Nothing Then Continue For
             ' Games whose expiry is more than a day past are hidden, as are games with no expiry
             ' date. An expiry of yesterday 15:00 still shows at 10:00 today, since the cutoff is
@@ -438,8 +436,7 @@ Public Class frmDownloadNew
             item.Text = g.Name
             If BingoProperties.Item("Mode") <> "PromoOnly" Then
                 If g.MissingTracks > 0 Then
-                    Dim m As Integer = g.MissingTracks
-                    item.Text = item.Text & " (" & m & " tracks missing)"
+                    item.Text = item.Text & " (" & g.MissingTracks & " tracks missing)"
                 End If
             Else
                 If g.LastScheduled <> "" Then
@@ -672,7 +669,6 @@ Public Class frmDownloadNew
         ' IF we are missing tracks download them from cloud
         Dim bOK As Boolean = True
         Dim e = New StringBuilder
-        Dim track As Integer = 0
 
         ' Missing Tracks If we are missing tracks download them from cloud
         Dim total As Integer = CountMissingTracks()
@@ -851,9 +847,7 @@ Public Class frmDownloadNew
     End Sub
     Private Sub pnlWhen_Layout(sender As Object, e As LayoutEventArgs) Handles pnlWhen.Layout
 
-        Dim panWidth As Integer = 0
-
-        panWidth = pnlWhen.Width
+        Dim panWidth As Integer = pnlWhen.Width
         RadDatePicker.Left = (panWidth - RadDatePicker.Width) / 2
         ' btDay4 is centred and the other buttons sit 12 pixels apart. A 784-wide panel with
         ' 128-wide buttons gives lefts of 48, 188, 328, 468 and 608.
@@ -884,15 +878,13 @@ Public Class frmDownloadNew
     End Sub
     Private Sub pnlWhere_Layout(sender As Object, e As LayoutEventArgs) Handles pnlWhere.Layout
 
-        Dim panWidth As Integer = 0
-        panWidth = pnlWhere.Width
+        Dim panWidth As Integer = pnlWhere.Width
         cbVenue.Left = (panWidth - cbVenue.Width) / 2
 
     End Sub
     Private Sub pnlEvent_Layout(sender As Object, e As LayoutEventArgs) Handles pnlEvent.Layout
 
-        Dim panWidth As Integer = 0
-        panWidth = pnlEvent.Width
+        Dim panWidth As Integer = pnlEvent.Width
         cbOccasion.Left = (panWidth - cbOccasion.Width) / 2
 
     End Sub

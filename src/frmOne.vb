@@ -81,7 +81,7 @@ Public Class frmOne
     Private Sub HideData()
 
         Dim row As Telerik.WinControls.UI.ListViewDataItem
-        For n = 0 To GameGrid.Items.Count - 1 Step +1
+        For n = 0 To GameGrid.Items.Count - 1
             row = GameGrid.Items(n)
             If row(2).ToString = "Finished" Or row(2).ToString = "Expired" Then
                 GameGrid.Items(n).Visible = False

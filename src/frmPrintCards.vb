@@ -485,13 +485,8 @@ Public Class frmPrintCards
     End Function
     Private Function FormatFooter(Optional ID As Integer = 0) As String
 
-        Dim _footer As String = ""
-
-        ' Produces card ID, game ID, game GameID and version, e.g. "042-" then ID, "-", GameID,
-        ' "." and Version.
-        _footer = _footer & ID.ToString(IDFormat) & "-" & BingoGame.ID & "-" & BingoGame.GameID & "." & BingoGame.Version
-
-        Return _footer
+        ' Card ID, game ID, then GameID and version, e.g. "042-7-12.3".
+        Return ID.ToString(IDFormat) & "-" & BingoGame.ID & "-" & BingoGame.GameID & "." & BingoGame.Version
     End Function
 
 

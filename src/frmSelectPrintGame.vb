@@ -13,9 +13,7 @@ Public Class frmSelectPrintGame
 
 
     Private Sub PrepGameList()
-        Dim GV As Telerik.WinControls.UI.RadListView
-        GV = GameList
-        With GV
+        With GameList
             .ViewType = Telerik.WinControls.UI.ListViewType.ListView
             .AllowArbitraryItemHeight = True
             .EnableKineticScrolling = True

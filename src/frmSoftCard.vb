@@ -54,25 +54,23 @@ Public Class frmSoftCard
     End Sub
 
     Private Sub SendEmail(ToAddr As String, Link As String)
-        Dim R As String
         Dim M As New Message
 
         M.Method = MessageMethods.Email.ToString
         M.ToAddress = ToAddr
         M.Subject = "Your Bingo Card for " & BingoGame.Name
         M.Body = "Click " & Link & " to load the Bingo Card for " & BingoGame.Name & "  being held at " & BingoGame.Venue & " on " & BingoGame.DateScheduled
-        R = M.Upload()
+        M.Upload()
 
     End Sub
 
     Private Sub SendSMS(ToAddr As String, Link As String)
-        Dim R As String
         Dim M As New Message
         M.Method = MessageMethods.SMS.ToString
         M.ToAddress = ToAddr
         M.Subject = "Your Bingo Card for " & BingoGame.Name
         M.Body = "Click " & Link & " to load the Bingo Card for " & BingoGame.Name & "  being held at " & BingoGame.Venue & " on " & BingoGame.DateScheduled
-        R = M.Upload()
+        M.Upload()
 
     End Sub
     Private Sub bSMS_Click(sender As Object, e As EventArgs) Handles bSMS.Click
