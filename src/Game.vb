@@ -212,7 +212,7 @@ Public Class Game
                     ' File Exists?
                     Dim fname As String = _track.FilePath
                     If Mode = "PromoOnly" Then
-                        fname = _track.EnryptedFile
+                        fname = _track.EncryptedFile
 
                     End If
 

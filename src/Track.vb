@@ -149,7 +149,7 @@ Public Class Track
             Return "https://tracks.example/bingo-songs/" & ID & "-" & Version & ".mp3e"
         End Get
     End Property
-    ReadOnly Property EnryptedFile As String
+    ReadOnly Property EncryptedFile As String
         Get
             If Version = Nothing Then
                 Return "C:\BrilaLin\bingo\music\" & ID & ".mp3e"

@@ -626,7 +626,7 @@ Public Class frmDownloadNew
         Dim cnt As Integer = 0
         For Each R As Round In BingoGame.Rounds
             For Each t As Track In R.Magazine
-                Dim Local As New IO.FileInfo(t.EnryptedFile)
+                Dim Local As New IO.FileInfo(t.EncryptedFile)
                 If Not Local.Exists Then
                     cnt += 1
                 End If
@@ -642,7 +642,7 @@ Public Class frmDownloadNew
         Dim err As Integer = 0
         For Each R As Round In BingoGame.Rounds
             For Each t As Track In R.Magazine
-                Dim Local As New IO.FileInfo(t.EnryptedFile)
+                Dim Local As New IO.FileInfo(t.EncryptedFile)
                 If Not Local.Exists Then
                     track += 1
                     fProgress2.pbProgress.Text = track & " of " & total & " tracks"

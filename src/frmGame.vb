@@ -106,7 +106,7 @@ Public Class frmGame
         Dim rnd As Round = BingoGame.CurrentRound
         Dim t As Track = BingoGame.CurrentSong
         Dim file As String = t.FilePath
-        If BingoGame.Mode = "PromoOnly" Then file = t.EnryptedFile
+        If BingoGame.Mode = "PromoOnly" Then file = t.EncryptedFile
         fAudio._audio.Play(file, rnd.Fade, ClipStart(rnd, t), t.Key)
         t.Played = True
         BingoGame.Save()

@@ -63,7 +63,7 @@ Public Class CloudTests
         Assert.Equal("The Pub", g.Venue)
         Assert.Equal(BingoProperties.MachineID, g.MachineID)
         For Each t In g.Rounds.SelectMany(Function(r) r.Magazine)
-            Assert.True(fAudio._audio.VerifyFile(t.EnryptedFile, t.Key))
+            Assert.True(fAudio._audio.VerifyFile(t.EncryptedFile, t.Key))
         Next
         Assert.Equal(1, Credits())
         Dim root As String = BingoProperties("WebServerRoot")
@@ -86,10 +86,10 @@ Public Class CloudTests
 
         ' A damaged track file fails.
         Dim track = g.Rounds(0).Magazine(0)
-        Dim text = File.ReadAllText(track.EnryptedFile)
-        File.WriteAllText(track.EnryptedFile, text.Substring(0, text.Length - 7))
-        Assert.False(fAudio._audio.VerifyFile(track.EnryptedFile, track.Key))
-        File.Delete(track.EnryptedFile)
+        Dim text = File.ReadAllText(track.EncryptedFile)
+        File.WriteAllText(track.EncryptedFile, text.Substring(0, text.Length - 7))
+        Assert.False(fAudio._audio.VerifyFile(track.EncryptedFile, track.Key))
+        File.Delete(track.EncryptedFile)
     End Sub
 
     <Fact>

@@ -58,10 +58,10 @@ Public Module Harness
             Dim rnd As New Round With {.Name = "Round " & r}
             For i As Integer = 0 To 14
                 Dim t As New Track With {.ID = id * 100 + r * 20 + i, .Title = "Song " & r & "." & i, .Artist = "Artist " & i, .CardColumn = i Mod 5, .ClipPosition = 1, .PlayLength = 2}
-                If Not File.Exists(t.EnryptedFile) Then
-                    File.WriteAllText(t.EnryptedFile & ".key", XMLUtil.Encrypt(XMLUtil.SaveNew(mp3, t.EnryptedFile), "", Nothing))
+                If Not File.Exists(t.EncryptedFile) Then
+                    File.WriteAllText(t.EncryptedFile & ".key", XMLUtil.Encrypt(XMLUtil.SaveNew(mp3, t.EncryptedFile), "", Nothing))
                 End If
-                t.Key = File.ReadAllText(t.EnryptedFile & ".key")
+                t.Key = File.ReadAllText(t.EncryptedFile & ".key")
                 rnd.Magazine.Add(t)
             Next
             g.Rounds.Add(rnd)
