@@ -325,10 +325,10 @@ Public Class frmOne
         End If
     End Sub
 
-    Private Sub GameList_CellFormatting(sender As Object, e As Telerik.WinControls.UI.ListViewCellFormattingEventArgs) Handles GameGrid.CellFormatting
+    Private Sub GameGrid_CellFormatting(sender As Object, e As Telerik.WinControls.UI.ListViewCellFormattingEventArgs) Handles GameGrid.CellFormatting
         DirectCast(e.CellElement, Telerik.WinControls.UI.LightVisualElement).DrawBorder = False
     End Sub
-    Private Sub GameList_Layout(sender As Object, e As System.Windows.Forms.LayoutEventArgs) Handles GameGrid.Layout
+    Private Sub GameGrid_Layout(sender As Object, e As System.Windows.Forms.LayoutEventArgs) Handles GameGrid.Layout
         ' The width is set only after binding has created the three columns. Column 1 is the only
         ' visible one.
         If GameGrid.Columns.Count > 2 Then
@@ -338,7 +338,7 @@ Public Class frmOne
 
 
 
-    Private Sub GameList_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles GameGrid.SelectedIndexChanged
+    Private Sub GameGrid_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles GameGrid.SelectedIndexChanged
         If bLoading Then Exit Sub
         If GameGrid.SelectedIndex >= 0 Then
             GameSelected(New Game().Deserialize(CType(GameGrid.Items(GameGrid.SelectedIndex)(0), String)))

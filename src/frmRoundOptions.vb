@@ -40,10 +40,10 @@ Public Class frmRoundOptions
 
     Public Sub Fill(ByVal roundIndex As Integer, rnd As Round)
         With Me
-            .lRound.Text = "Round " & CStr(roundIndex)
-            .btClose.Text = "Continue to" & vbCrLf & "Round " & CStr(roundIndex)
+            .lRound.Text = "Round " & roundIndex
+            .btClose.Text = "Continue to" & vbCrLf & "Round " & roundIndex
             If roundIndex > 1 Then
-                .btCancel.Text = "Cancel and Return " & vbCrLf & "to Round " & CStr(roundIndex - 1)
+                .btCancel.Text = "Cancel and Return " & vbCrLf & "to Round " & (roundIndex - 1)
                 .btCancel.Visible = True
             Else
                 .btCancel.Visible = False
