@@ -200,9 +200,9 @@ Partial Public Class MyWebClient
             inStream.Close()
         Catch ex As Exception
             mData = Nothing
-            Log("Error downloading " + mURL, ex)
             ' Unlike DoDownload, the failure goes on: DownloadString throws it on the caller's thread.
             LastError = "Error downloading " + mURL + vbNewLine + ex.Message
+            Log(LastError)
         Finally
             ThreadDone = True
         End Try
